@@ -112,11 +112,11 @@ Partial Public Class frmAgent
                 gs_DBName = MyTrim(gs_DBName)
                 ' Strips the file name off the end to leave the folder, e.g. "C:\Data\Co.mdb" (14
                 ' chars) minus "Co.mdb" (6) gives "C:\Data\" (8).
-                gs_Directory = Left(gs_DBDir, Len(Trim(gs_DBDir)) - Len(Trim(gs_DBName)))
+                gs_Directory = Strings.Left(gs_DBDir, Len(Trim(gs_DBDir)) - Len(Trim(gs_DBName)))
 
                 ' Replaces the last three characters of the file name with "BQS", e.g. "Co.mdb"
                 ' becomes "Co.BQS". This assumes a three-letter extension.
-                gs_SettingsPath = gs_Directory & Left(Trim(gs_DBName), Len(Trim(gs_DBName)) - 3) & "BQS"
+                gs_SettingsPath = gs_Directory & Strings.Left(Trim(gs_DBName), Len(Trim(gs_DBName)) - 3) & "BQS"
 
             End If
 

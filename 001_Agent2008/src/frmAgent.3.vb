@@ -7,7 +7,6 @@ Imports System.Data.OleDb
 Partial Public Class frmAgent
     Inherits System.Windows.Forms.Form
 
-    Public Shared DefInstance As frmAgent
 
     ''' <summary>
     ''' This only sets systemShutdown. The message still always goes on to the base handler, so
@@ -106,7 +105,7 @@ Partial Public Class frmAgent
                 gp_cnGlobal(False, "")
                 If (gf_CheckValidDB(GenDeclerations.fs_dbdir, False, "")) Then
                     GenDeclerations.gs_DBDir = GenDeclerations.fs_dbdir
-                    GenDeclerations.gs_SecurityOn = isSecurityOn()
+                    GenDeclerations.gs_SecurityOn = fp_isSecurityOn()
                     frmLogin.chkremember.CheckState = 0 'clear security Cache as database has changed
                     'reset data in registry,if changed
                     gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", GenDeclerations.gs_DBDir)

@@ -13,6 +13,7 @@ Public Class frmAgentMsg
     Inherits System.Windows.Forms.Form
 
     Private Shared m_vb6FormDefInstance As frmAgentMsg
+    Private DailyView, WeeklyView As Boolean
     Private Shared m_InitializingDefInstance As Boolean
     ''' <summary>
     ''' Default-instance accessor. It creates a new form whenever none exists or the previous one

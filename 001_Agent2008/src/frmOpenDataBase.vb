@@ -1,24 +1,25 @@
 Public Class frmOpenDataBase
 
     Private fi_formLoadCompleted As Short
+    Private hCRPEMod, hCRWRAPMod As Long
 
-    Public Shared Property DefInstance() As frmAgent
+    Public Shared Property DefInstance() As frmOpenDataBase
         Get
             ' Creates the shared instance on first use and again after it has been disposed. The
             ' flag stays True only while it is being constructed.
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
-                m_vb6FormDefInstance = New frmAgent()
+                m_vb6FormDefInstance = New frmOpenDataBase()
                 m_InitializingDefInstance = False
             End If
             DefInstance = m_vb6FormDefInstance
         End Get
-        Set(ByVal value As frmAgent)
+        Set(ByVal value As frmOpenDataBase)
             m_vb6FormDefInstance = Value
         End Set
     End Property
 
-    Private Shared m_vb6FormDefInstance As frmAgent
+    Private Shared m_vb6FormDefInstance As frmOpenDataBase
     Private Shared m_InitializingDefInstance As Boolean
 
 #Region "Open Database"

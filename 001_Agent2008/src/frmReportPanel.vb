@@ -160,8 +160,8 @@ Public Class frmReportPanel
                 ' The date is built from its parts as month/day/year without zero padding,
                 ' whatever the machine's date settings. For example, month 4 and day 3 give "4/3/"
                 ' followed by the year.
-                lsFrom = Month(.dateFrom1.Value).ToString & "/" & Day(.dateFrom1.Value).ToString & "/" & Year(.dateFrom1.Value).ToString
-                lsTo = Month(.dateTo1.Value).ToString & "/" & Day(.dateTo1.Value).ToString & "/" & Year(.dateTo1.Value).ToString
+                lsFrom = Month(.dateFrom1.Value).ToString & "/" & Microsoft.VisualBasic.Day(.dateFrom1.Value).ToString & "/" & Year(.dateFrom1.Value).ToString
+                lsTo = Month(.dateTo1.Value).ToString & "/" & Microsoft.VisualBasic.Day(.dateTo1.Value).ToString & "/" & Year(.dateTo1.Value).ToString
                 QRId.Item("Q1From") = lsFrom
                 QRId.Item("Q1To") = lsTo
                 QRId.Item("Q1Rangeon") = .opt1a.Checked
@@ -174,8 +174,8 @@ Public Class frmReportPanel
                 QRId.Item("Q2And") = CInt(.chk2.Checked)
                 QRId.Item("Q2Field") = Trim(.cmbField2.Text) & ""
                 QRId.Item("Q2RangeType") = .cmbDate2.Text
-                lsFrom = Month(.dateFrom2.Value).ToString & "/" & Day(.dateFrom2.Value).ToString & "/" & Year(.dateFrom2.Value).ToString
-                lsTo = Month(.dateTo2.Value).ToString & "/" & Day(.dateTo2.Value).ToString & "/" & Year(.dateTo2.Value).ToString
+                lsFrom = Month(.dateFrom2.Value).ToString & "/" & Microsoft.VisualBasic.Day(.dateFrom2.Value).ToString & "/" & Year(.dateFrom2.Value).ToString
+                lsTo = Month(.dateTo2.Value).ToString & "/" & Microsoft.VisualBasic.Day(.dateTo2.Value).ToString & "/" & Year(.dateTo2.Value).ToString
                 QRId.Item("Q2From") = lsFrom
                 QRId.Item("Q2To") = lsTo
                 QRId.Item("Q2Rangeon") = .opt2a.Checked

@@ -56,7 +56,7 @@ Partial Public Class frmReports
 	End Sub
 	
 	Private Sub cmbQueryName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbQueryName.KeyUp
-		gp_ddkeyup_New(e, cmbQueryName)
+		gp_ddkeyup(e, cmbQueryName)
 	End Sub
 	
 	Private Sub PopReports_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles PopReports.ToolClick

@@ -10,7 +10,6 @@ Imports System.Drawing.Image
 Partial Public Class frmReports
     Inherits System.Windows.Forms.Form
 
-    Const WM_GETMINMAXINFO As Integer = &H24
 
     Public Shared Property DefInstance() As frmReports
         Get

@@ -6,7 +6,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class frmReports
     Inherits System.Windows.Forms.Form
 
-    Const WM_GETMINMAXINFO As Integer = &H24
 
     Private Sub fp_GetFilterList()
 

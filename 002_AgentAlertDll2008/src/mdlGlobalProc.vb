@@ -9,7 +9,7 @@ Imports System.Reflection
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolBars
 
-Module mdlGlobalProc
+Public Module mdlGlobalProc
     Public cnGlobal As New System.Data.OleDb.OleDbConnection
     Public cnAGGlobal As New System.Data.OleDb.OleDbConnection
     Public gs_ConnectStringAG As String
