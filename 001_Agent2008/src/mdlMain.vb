@@ -68,13 +68,13 @@ Module mdlMain
                 Exit Sub
             End If
 
-            AppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+            AppPath = Path.GetDirectoryName(Application.ExecutablePath)
             If Screen.PrimaryScreen.Bounds.Right < 800 Or Screen.PrimaryScreen.Bounds.Bottom < 600 Then
                 MessageBox.Show("Agent 2008 needs minimum 800 x 600 resolution to run.")
                 Exit Sub
             End If
 
-            AppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+            AppPath = Path.GetDirectoryName(Application.ExecutablePath)
 
             gsHelpFilePath = AppPath & "\Agent9.chm"
 

@@ -778,6 +778,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _tree As Boolean
         Private _quiet As Integer
         Private _lastActive As UltraGridRow
+        Private _selectPending As Boolean
 
         Public Event InitializeLayout(ByVal sender As Object, ByVal e As InitializeLayoutEventArgs)
         Public Event AfterRowActivate(ByVal sender As Object, ByVal e As EventArgs)
@@ -816,7 +817,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 _quiet += 1
                 Try
                     ' Mono rebinds a grid when its handle is made, dropping selection and current row: make it now.
-                    If Not _dgv.IsHandleCreated Then _dgv.Handle.ToInt32()
+                    If Not _dgv.IsHandleCreated Then
+                        Dim handle As IntPtr = _dgv.Handle
+                    End If
                     _source = value
                     _view = ToView(value, False)
                     _tree = _view IsNot Nothing AndAlso _view.Table.DataSet IsNot Nothing AndAlso _view.Table.ChildRelations.Count > 0
@@ -1037,9 +1040,17 @@ Namespace Infragistics.Win.UltraWinGrid
             If _quiet = 0 Then CheckActive()
         End Sub
 
-        ' Only the user's own selecting (the grid has focus) counts, not the grid following its data.
+        ' Only the user's own selecting (the grid has focus) counts, not the grid following its data. The
+        ' event comes once per action, after the click has also moved the active row.
         Private Sub _dgv_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _dgv.SelectionChanged
-            If _quiet = 0 AndAlso _dgv.Focused Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs)
+            If _quiet > 0 OrElse Not _dgv.Focused OrElse _selectPending Then Return
+            _selectPending = True
+            BeginInvoke(New MethodInvoker(AddressOf RaiseSelectChange))
+        End Sub
+
+        Private Sub RaiseSelectChange()
+            _selectPending = False
+            RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs)
         End Sub
 
         Private Sub _dgv_Sorted(ByVal sender As Object, ByVal e As EventArgs) Handles _dgv.Sorted
@@ -1057,6 +1068,12 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnContextMenuStripChanged(ByVal e As EventArgs)
             _dgv.ContextMenuStrip = ContextMenuStrip
             MyBase.OnContextMenuStripChanged(e)
+        End Sub
+
+        ' Mono leaves the scrollbar where it was when a row was made current before the grid was shown.
+        Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible Then _dgv.PerformLayout()
         End Sub
 
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)

@@ -129,10 +129,11 @@ Namespace Global.System.Data.OleDb
             If _connection.State <> ConnectionState.Open Then Throw New InvalidOperationException(method & " requires an open and available Connection. The connection's current state is Closed.")
             If _connection.Inner Is Nothing Then Throw New OleDbException("No database is selected on this connection.", OleDbException.E_FAIL)
             Dim markers As Integer
-            Dim cmd As SqliteCommand = _connection.Inner.CreateCommand()
-            cmd.CommandText = JetSql.Translate(_text, markers)
-            cmd.CommandTimeout = _timeout
+            Dim sql As String = JetSql.Translate(_text, markers)
             If markers > _parameters.Count Then Throw New OleDbException("No value given for one or more required parameters.", OleDbException.NO_VALUE)
+            Dim cmd As SqliteCommand = _connection.Inner.CreateCommand()
+            cmd.CommandText = sql
+            cmd.CommandTimeout = _timeout
             For k As Integer = 0 To markers - 1
                 cmd.Parameters.Add(New SqliteParameter("@p" & k, _parameters(k).BindValue()))
             Next
@@ -181,7 +182,7 @@ Namespace Global.System.Data.OleDb
         Private Function RunReader(ByVal behavior As CommandBehavior, ByVal method As String) As OleDbDataReader
             Dim cmd As SqliteCommand = Prepared(method)
             Try
-                Return New OleDbDataReader(Me, cmd, cmd.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), (behavior And CommandBehavior.CloseConnection) <> 0)
+                Return New OleDbDataReader(Me, cmd, behavior)
             Catch ex As SqliteException
                 cmd.Dispose()
                 Throw Translated(ex)

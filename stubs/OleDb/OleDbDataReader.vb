@@ -8,57 +8,100 @@ Namespace Global.System.Data.OleDb
         Inherits DbDataReader
 
         Private ReadOnly _owner As OleDbCommand
-        Private ReadOnly _cmd As SqliteCommand
-        Private ReadOnly _inner As SqliteDataReader
         Private ReadOnly _closeConnection As Boolean
         Private ReadOnly _names() As String
         Private ReadOnly _types() As Type
+        Private ReadOnly _decl() As String
+        Private ReadOnly _schema As DataTable
+        Private ReadOnly _rows As New List(Of Object())
+        Private ReadOnly _affected As Integer
+        Private ReadOnly _visible As Integer
+        Private _pos As Integer = -1
+        Private _closed As Boolean
 
-        Friend Sub New(ByVal owner As OleDbCommand, ByVal cmd As SqliteCommand, ByVal inner As SqliteDataReader, ByVal closeConnection As Boolean)
+        ' The rows are read at once, so no SQLite statement (and no file lock) outlives the call.
+        Friend Sub New(ByVal owner As OleDbCommand, ByVal cmd As SqliteCommand, ByVal behavior As CommandBehavior)
             _owner = owner
-            _cmd = cmd
-            _inner = inner
-            _closeConnection = closeConnection
-            Dim n As Integer = inner.FieldCount
-            ReDim _names(n - 1)
-            ReDim _types(n - 1)
-            Dim seen As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
-            For i As Integer = 0 To n - 1
-                _names(i) = inner.GetName(i)
-                seen(_names(i)) = If(seen.ContainsKey(_names(i)), seen(_names(i)), 0) + 1
-                Dim decl As String = inner.GetDataTypeName(i).ToUpperInvariant()
-                If decl.IndexOf("("c) > 0 Then decl = decl.Substring(0, decl.IndexOf("("c)).Trim()
-                Select Case decl
-                    Case "INTEGER", "INT", "LONG", "COUNTER", "AUTOINCREMENT" : _types(i) = GetType(Integer)
-                    Case Else : _types(i) = inner.GetFieldType(i)
-                End Select
-            Next
-            ' Jet names a column that occurs twice after its table: AlertDetails.AlertID.
-            If seen.Count < n Then
-                Dim st As DataTable = inner.GetSchemaTable()
+            _closeConnection = (behavior And CommandBehavior.CloseConnection) <> 0
+            Dim inner As SqliteDataReader = cmd.ExecuteReader(behavior And Not CommandBehavior.CloseConnection)
+            Try
+                Dim n As Integer = inner.FieldCount
+                _visible = inner.VisibleFieldCount
+                ReDim _names(n - 1)
+                ReDim _types(n - 1)
+                ReDim _decl(n - 1)
+                Dim seen As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
                 For i As Integer = 0 To n - 1
-                    Dim t As Object = st.Rows(i)("BaseTableName")
-                    If seen(inner.GetName(i)) > 1 AndAlso Not TypeOf t Is DBNull AndAlso CStr(t) <> "" Then _names(i) = CStr(t) & "." & _names(i)
+                    _names(i) = inner.GetName(i)
+                    seen(_names(i)) = If(seen.ContainsKey(_names(i)), seen(_names(i)), 0) + 1
+                    _decl(i) = inner.GetDataTypeName(i)
+                    Dim decl As String = _decl(i).ToUpperInvariant()
+                    If decl.IndexOf("("c) > 0 Then decl = decl.Substring(0, decl.IndexOf("("c)).Trim()
+                    Select Case decl
+                        Case "INTEGER", "INT", "LONG", "COUNTER", "AUTOINCREMENT" : _types(i) = GetType(Integer)
+                        Case Else : _types(i) = inner.GetFieldType(i)
+                    End Select
                 Next
-            End If
+                If n > 0 Then
+                    _schema = inner.GetSchemaTable().Copy()
+                    For Each c As DataColumn In _schema.Columns
+                        c.ReadOnly = False
+                    Next
+                    For i As Integer = 0 To Math.Min(_schema.Rows.Count, n) - 1
+                        ' Jet names a column that occurs twice after its table: AlertDetails.AlertID.
+                        Dim t As Object = _schema.Rows(i)("BaseTableName")
+                        If seen(_names(i)) > 1 AndAlso Not TypeOf t Is DBNull AndAlso CStr(t) <> "" Then _names(i) = CStr(t) & "." & _names(i)
+                        _schema.Rows(i)("ColumnName") = _names(i)
+                        _schema.Rows(i)("DataType") = _types(i)
+                    Next
+                End If
+                If (behavior And CommandBehavior.SchemaOnly) = 0 Then
+                    While inner.Read()
+                        Dim row(n - 1) As Object
+                        For i As Integer = 0 To n - 1
+                            row(i) = ValueOf(inner, i)
+                        Next
+                        _rows.Add(row)
+                    End While
+                End If
+                _affected = inner.RecordsAffected
+            Catch ex As SqliteException
+                Throw owner.Translated(ex)
+            Finally
+                inner.Close()
+                cmd.Dispose()
+            End Try
         End Sub
 
-        Public Overrides Function Read() As Boolean
+        ' SQLite's value converted to the column's Jet type; text that is no date reads as Null in a date column.
+        Private Function ValueOf(ByVal inner As SqliteDataReader, ByVal ordinal As Integer) As Object
+            If inner.IsDBNull(ordinal) Then Return DBNull.Value
+            Dim v As Object
             Try
-                Return _inner.Read()
-            Catch ex As SqliteException
-                Throw _owner.Translated(ex)
+                v = inner.GetValue(ordinal)
+            Catch ex As FormatException
+                Dim d As DateTime
+                If JetSql.ParseDate(inner.GetString(ordinal), d) Then Return d
+                Return DBNull.Value
             End Try
+            If _types(ordinal) Is GetType(Integer) AndAlso TypeOf v Is Long AndAlso CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue Then Return CInt(v)
+            Return v
+        End Function
+
+        Public Overrides Function Read() As Boolean
+            If _closed Then Throw New InvalidOperationException("Invalid attempt to call Read when reader is closed.")
+            _pos = Math.Min(_pos + 1, _rows.Count)
+            Return _pos < _rows.Count
         End Function
 
         Public Overrides Function NextResult() As Boolean
-            Return _inner.NextResult()
+            _pos = _rows.Count
+            Return False
         End Function
 
         Public Overrides Sub Close()
-            If _inner.IsClosed Then Return
-            _inner.Close()
-            _cmd.Dispose()
+            If _closed Then Return
+            _closed = True
             If _closeConnection AndAlso _owner.Connection IsNot Nothing Then _owner.Connection.Close()
         End Sub
 
@@ -69,13 +112,13 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides ReadOnly Property IsClosed() As Boolean
             Get
-                Return _inner.IsClosed
+                Return _closed
             End Get
         End Property
 
         Public Overrides ReadOnly Property RecordsAffected() As Integer
             Get
-                Return _inner.RecordsAffected
+                Return _affected
             End Get
         End Property
 
@@ -93,13 +136,13 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides ReadOnly Property VisibleFieldCount() As Integer
             Get
-                Return _inner.VisibleFieldCount
+                Return _visible
             End Get
         End Property
 
         Public Overrides ReadOnly Property HasRows() As Boolean
             Get
-                Return _inner.HasRows
+                Return _rows.Count > 0
             End Get
         End Property
 
@@ -119,38 +162,20 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function GetDataTypeName(ByVal ordinal As Integer) As String
-            Return _inner.GetDataTypeName(ordinal)
+            Return _decl(ordinal)
         End Function
 
         Public Overrides Function GetSchemaTable() As DataTable
-            Dim st As DataTable = _inner.GetSchemaTable().Copy()
-            For Each c As DataColumn In st.Columns
-                c.ReadOnly = False
-            Next
-            For i As Integer = 0 To Math.Min(st.Rows.Count, _names.Length) - 1
-                st.Rows(i)("ColumnName") = _names(i)
-                st.Rows(i)("DataType") = _types(i)
-            Next
-            Return st
+            Return _schema
         End Function
 
         Public Overrides Function IsDBNull(ByVal ordinal As Integer) As Boolean
-            Return _inner.IsDBNull(ordinal)
+            Return TypeOf GetValue(ordinal) Is DBNull
         End Function
 
-        ' SQLite's value converted to the column's Jet type; text that is no date reads as Null in a date column.
         Public Overrides Function GetValue(ByVal ordinal As Integer) As Object
-            If _inner.IsDBNull(ordinal) Then Return DBNull.Value
-            Dim v As Object
-            Try
-                v = _inner.GetValue(ordinal)
-            Catch ex As FormatException
-                Dim d As DateTime
-                If JetSql.ParseDate(_inner.GetString(ordinal), d) Then Return d
-                Return DBNull.Value
-            End Try
-            If _types(ordinal) Is GetType(Integer) AndAlso TypeOf v Is Long AndAlso CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue Then Return CInt(v)
-            Return v
+            If _pos < 0 OrElse _pos >= _rows.Count Then Throw New InvalidOperationException("No data exists for the row/column.")
+            Return _rows(_pos)(ordinal)
         End Function
 
         Public Overrides Function GetValues(ByVal values() As Object) As Integer
@@ -182,7 +207,11 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function GetBytes(ByVal ordinal As Integer, ByVal dataOffset As Long, ByVal buffer() As Byte, ByVal bufferOffset As Integer, ByVal length As Integer) As Long
-            Return _inner.GetBytes(ordinal, dataOffset, buffer, bufferOffset, length)
+            Dim b() As Byte = CType(GetValue(ordinal), Byte())
+            If buffer Is Nothing Then Return b.Length
+            Dim n As Integer = CInt(Math.Max(0, Math.Min(length, b.Length - dataOffset)))
+            Array.Copy(b, dataOffset, buffer, bufferOffset, n)
+            Return n
         End Function
 
         Public Overrides Function GetChar(ByVal ordinal As Integer) As Char
@@ -190,7 +219,11 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function GetChars(ByVal ordinal As Integer, ByVal dataOffset As Long, ByVal buffer() As Char, ByVal bufferOffset As Integer, ByVal length As Integer) As Long
-            Return _inner.GetChars(ordinal, dataOffset, buffer, bufferOffset, length)
+            Dim c() As Char = GetString(ordinal).ToCharArray()
+            If buffer Is Nothing Then Return c.Length
+            Dim n As Integer = CInt(Math.Max(0, Math.Min(length, c.Length - dataOffset)))
+            Array.Copy(c, dataOffset, buffer, bufferOffset, n)
+            Return n
         End Function
 
         Public Overrides Function GetDateTime(ByVal ordinal As Integer) As DateTime
@@ -210,7 +243,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function GetGuid(ByVal ordinal As Integer) As Guid
-            Return _inner.GetGuid(ordinal)
+            Return CType(GetValue(ordinal), Guid)
         End Function
 
         Public Overrides Function GetInt16(ByVal ordinal As Integer) As Short

@@ -4,25 +4,16 @@ Imports System.Data.Common
 Namespace Global.System.Data.OleDb
 
     Public Enum OleDbType
-        Empty = 0
         SmallInt = 2
         [Integer] = 3
-        [Single] = 4
         [Double] = 5
-        Currency = 6
         [Date] = 7
         [Boolean] = 11
-        [Decimal] = 14
-        TinyInt = 16
         BigInt = 20
-        [Char] = 129
         WChar = 130
         DBDate = 133
         DBTimeStamp = 135
-        VarChar = 200
-        LongVarChar = 201
         VarWChar = 202
-        LongVarWChar = 203
     End Enum
 
     Public NotInheritable Class OleDbSchemaGuid
@@ -40,9 +31,6 @@ Namespace Global.System.Data.OleDb
                 Return _message
             End Get
         End Property
-        Public Overrides Function ToString() As String
-            Return _message
-        End Function
     End Class
 
     Public NotInheritable Class OleDbErrorCollection
@@ -53,7 +41,7 @@ Namespace Global.System.Data.OleDb
         Inherits DbException
         Private ReadOnly _errors As New OleDbErrorCollection()
 
-        ' Err.Number in VB is the exception's HResult, which DbException sets from errorCode.
+        ' ErrorCode is the HResult; VB's Err.Number maps only an exact COMException to it, any other exception to 5.
         Friend Sub New(ByVal message As String, ByVal errorCode As Integer, Optional ByVal inner As Exception = Nothing)
             MyBase.New(message, inner)
             HResult = errorCode

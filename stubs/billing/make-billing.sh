@@ -9,6 +9,9 @@ sqlite3 "$1" < "$sql"
 if [ $# -eq 3 ]; then
   mkdir -p "$2"
   rm -f "$2/$3.db"
-  { cat "$sql"; echo "CREATE TABLE sysusers (uid SMALLINT PRIMARY KEY, name TEXT COLLATE NOCASE NOT NULL);"
-    echo "INSERT INTO sysusers VALUES (1,'dbo'), (5,'billingSQL'), (6,'billingGuest');"; } | sqlite3 "$2/$3.db"
+  { cat "$sql"; echo "CREATE TABLE sysusers (uid INTEGER PRIMARY KEY, name TEXT COLLATE NOCASE NOT NULL);"
+    echo "INSERT INTO sysusers VALUES (1,'dbo');"
+    # the database users are the SQL logins the program itself connects with
+    grep -ho "User ID=[A-Za-z]\+" "$(dirname "$0")/../../001_Agent2008/src/mdlMain.vb" | sort -u | cut -d= -f2 |
+      while read -r u; do echo "INSERT INTO sysusers (name) VALUES ('$u');"; done; } | sqlite3 "$2/$3.db"
 fi
