@@ -5,7 +5,8 @@ Imports System.Threading
 Imports System.Reflection
 
 Public Module TestEnv
-    Public ReadOnly Root As String = "/tmp/agent2008-tests"
+    ''' <summary>The tests' folder: HOME's parent (test.runsettings).</summary>
+    Public ReadOnly Root As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("HOME"))
     Public ReadOnly ProgramDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
     ''' <summary>Caption and text of every message box shown, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
