@@ -85,7 +85,7 @@ Module mdlMain
             gs_DataProvider = "JET"
             gs_DBpwd = "<DEFAULT_DB_PASSWORD>" 'default database password
             gs_DBAPpwd = "<DEFAULT_DB_PASSWORD>" 'default database password
-            If gf_GetRegSetting("AG90", "GENERAL", "Load_Wizard", "0") = "0" Then
+            If Not gb_settings And gf_GetRegSetting("AG90", "GENERAL", "Load_Wizard", "0") = "0" Then
                 objFrmStartup = New FrmStartUp()
                 Application.Run(objFrmStartup)
                 objFrmStartup.Close()
