@@ -149,7 +149,7 @@ Module mdlMain
                                 If Not gf_CheckValidDB(gs_DBDir) Then
                                     End
                                 End If
-                                gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                                gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                                 gp_WritetoReg("software\BRINOMEX\AG90", "DataProvider", gs_DataProvider)
                             Else
                                 End
@@ -162,7 +162,7 @@ Module mdlMain
                             If Not gf_CheckValidDB(gs_DBDir) Then
                                 End
                             End If
-                            gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                            gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                             gp_WritetoReg("software\BRINOMEX\AG90", "DataProvider", gs_DataProvider)
                     End Select
                 Else
@@ -172,7 +172,7 @@ Module mdlMain
                 If Not gf_CheckValidDB(gs_DBDir) Then
                     MessageBox.Show("The database could not be loaded. BillQuick Agent will be terminated!", "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
-                    gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", "")
+                    gp_WritetoReg("software\BRINOMEX\AG90", "Database", "")
                     End
 
                 End If
@@ -398,7 +398,7 @@ Module mdlMain
                         If gi_ReturnStatus = -1 Then
 
                             gs_DBDir = gs_InitialCatalog
-                            gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                            gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                             gf_CheckValidDB = gf_CheckVersion4SQL(gs_DBDir, gs_ConnectString, gs_DBpwd)
                         Else
                             gf_CheckValidDB = False
