@@ -268,6 +268,7 @@ Module mdlMain
 
                 dta_Agent = New OleDbDataAdapter(SQLAgentCommand, ConAG)
                 DBNameCB = New OleDbCommandBuilder(dta_Agent)
+                Try
                 dta_Agent.Fill(dtAgent, "Report")
 
                 dta_Agent.FillSchema(dtAgent, SchemaType.Source, "Report")
@@ -277,6 +278,7 @@ Module mdlMain
                 dta_Agent = Nothing
                 dtAgent.Dispose()
                 dtAgent = Nothing
+                Catch
                 If Err().Number <> 0 Then
                     'field in Agent does not exist. Need to redefine the field size
                     With li_command
@@ -298,6 +300,7 @@ Module mdlMain
                         .ExecuteNonQuery()
                     End With
                 End If
+                End Try
 
                 li_command.Dispose()
                 li_command = Nothing
