@@ -613,6 +613,7 @@ Partial Public Class frmLogin
         Me.Dispose()
         Me.Close()
         Application.Exit()
+        End
     End Sub
 #End Region
 
