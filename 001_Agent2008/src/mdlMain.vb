@@ -85,7 +85,7 @@ Module mdlMain
             gs_DataProvider = "JET"
             gs_DBpwd = "<DEFAULT_DB_PASSWORD>" 'default database password
             gs_DBAPpwd = "<DEFAULT_DB_PASSWORD>" 'default database password
-            If gf_GetRegSetting("AG90", "GENERAL", "Load_Wizard", "0") = "0" Then
+            If Not gb_settings And gf_GetRegSetting("AG90", "GENERAL", "Load_Wizard", "0") = "0" Then
                 objFrmStartup = New FrmStartUp()
                 Application.Run(objFrmStartup)
                 objFrmStartup.Close()
@@ -149,7 +149,7 @@ Module mdlMain
                                 If Not gf_CheckValidDB(gs_DBDir) Then
                                     End
                                 End If
-                                gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                                gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                                 gp_WritetoReg("software\BRINOMEX\AG90", "DataProvider", gs_DataProvider)
                             Else
                                 End
@@ -162,7 +162,7 @@ Module mdlMain
                             If Not gf_CheckValidDB(gs_DBDir) Then
                                 End
                             End If
-                            gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                            gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                             gp_WritetoReg("software\BRINOMEX\AG90", "DataProvider", gs_DataProvider)
                     End Select
                 Else
@@ -172,7 +172,7 @@ Module mdlMain
                 If Not gf_CheckValidDB(gs_DBDir) Then
                     MessageBox.Show("The database could not be loaded. BillQuick Agent will be terminated!", "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
-                    gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", "")
+                    gp_WritetoReg("software\BRINOMEX\AG90", "Database", "")
                     End
 
                 End If
@@ -268,6 +268,7 @@ Module mdlMain
 
                 dta_Agent = New OleDbDataAdapter(SQLAgentCommand, ConAG)
                 DBNameCB = New OleDbCommandBuilder(dta_Agent)
+                Try
                 dta_Agent.Fill(dtAgent, "Report")
 
                 dta_Agent.FillSchema(dtAgent, SchemaType.Source, "Report")
@@ -277,6 +278,7 @@ Module mdlMain
                 dta_Agent = Nothing
                 dtAgent.Dispose()
                 dtAgent = Nothing
+                Catch
                 If Err().Number <> 0 Then
                     'field in Agent does not exist. Need to redefine the field size
                     With li_command
@@ -298,6 +300,7 @@ Module mdlMain
                         .ExecuteNonQuery()
                     End With
                 End If
+                End Try
 
                 li_command.Dispose()
                 li_command = Nothing
@@ -398,7 +401,7 @@ Module mdlMain
                         If gi_ReturnStatus = -1 Then
 
                             gs_DBDir = gs_InitialCatalog
-                            gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                            gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                             gf_CheckValidDB = gf_CheckVersion4SQL(gs_DBDir, gs_ConnectString, gs_DBpwd)
                         Else
                             gf_CheckValidDB = False
