@@ -4,6 +4,9 @@ Imports System.IO
 Imports System.Threading
 Imports System.Reflection
 
+' The program's state is global: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module TestEnv
     ''' <summary>The tests' folder: HOME's parent (test.runsettings).</summary>
     Public ReadOnly Root As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("HOME"))
