@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmReports
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmbFrom6_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbFrom6_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFrom6.Leave
         ' Lets pending UI messages run before the field and range texts are read.
         System.Windows.Forms.Application.DoEvents()
         'List can have a change of only one line. All the lines are loaded in the same list.
@@ -32,31 +32,31 @@ Partial Public Class frmReports
         End If
         System.Windows.Forms.Application.DoEvents()
     End Sub
-    Private Sub cmbFrom3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbFrom3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbFrom3.KeyDown
         gp_ddkeyup(e, cmbFrom3)
     End Sub
-    Private Sub cmbFrom4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbFrom4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbFrom4.KeyDown
         gp_ddkeyup(e, cmbFrom4)
     End Sub
-    Private Sub cmbFrom5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbFrom5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbFrom5.KeyDown
         gp_ddkeyup(e, cmbFrom5)
     End Sub
-    Private Sub cmbFrom6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbFrom6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbFrom6.KeyDown
         gp_ddkeyup(e, cmbFrom6)
     End Sub
-    Private Sub cmbTo3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbTo3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTo3.KeyDown
         gp_ddkeyup(e, cmbTo3)
     End Sub
-    Private Sub cmbTo5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbTo5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTo5.KeyDown
         gp_ddkeyup(e, cmbTo5)
     End Sub
-    Private Sub cmbTo6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbTo6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTo6.KeyDown
         gp_ddkeyup(e, cmbTo6)
     End Sub
-    Private Sub cmbTo4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbTo4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTo4.KeyDown
         gp_ddkeyup(e, cmbTo4)
     End Sub
-    Private Sub cmbField2_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbField2_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbField2.InitializeLayout
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
 
         ' The single visible column is fixed at 160 for the first two field lists and 130 for the

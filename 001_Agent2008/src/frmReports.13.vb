@@ -122,7 +122,7 @@ Partial Public Class frmReports
 		fs_GotFocusText = cmbField4.Text & ""
 	End Sub
 	
-	Private Sub cmbField2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub cmbField2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbField2.Enter
 	End Sub
 	
 	Private Sub cmbField5_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbField5.Enter

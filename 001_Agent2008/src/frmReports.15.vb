@@ -101,7 +101,7 @@ Partial Public Class frmReports
     ''' Fills the combo with databases on the named server that contain a BQSTable table. Under On
     ''' Error Resume Next a failing statement is skipped and the next one runs.
     ''' </summary>
-    Private Sub cmbSQLDB_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbSQLDB_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSQLDB.DropDown
         On Error Resume Next
         Dim rsTables As DataTable
         Dim cnOLe As OleDb.OleDbConnection
