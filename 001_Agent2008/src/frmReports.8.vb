@@ -229,9 +229,9 @@ Partial Public Class frmReports
             For Each s_Item In s_Items
                 ' The group name is the last path segment, so C:\Reports\Sales gives Sales. A
                 ' WordTemplate folder adds neither a group nor files.
-                If s_Item.Substring(s_Item.LastIndexOf("\") + 1, s_Item.Length - (s_Item.LastIndexOf("\") + 1)) = "WordTemplate" Then GoTo Nextitem
+                If Path.GetFileName(s_Item) = "WordTemplate" Then GoTo Nextitem
                 objReportGrpRow = objReportGrps.NewRow
-                objReportGrpRow.Item("Group") = s_Item.Substring(s_Item.LastIndexOf("\") + 1, s_Item.Length - (s_Item.LastIndexOf("\") + 1))
+                objReportGrpRow.Item("Group") = Path.GetFileName(s_Item)
                 objReportGrps.Rows.Add(objReportGrpRow)
 
                 If System.IO.Directory.Exists(s_Item) Then
@@ -240,7 +240,7 @@ Partial Public Class frmReports
                     For Each s_File In Directory.GetFiles(s_Item & "\", "*.rpt")
                         objReportFilesRow = objReportFiles.NewRow
                         objReportFilesRow.Item("File") = Path.GetFileName(s_File)
-                        objReportFilesRow.Item("Group") = s_Item.Substring(s_Item.LastIndexOf("\") + 1, s_Item.Length - (s_Item.LastIndexOf("\") + 1))
+                        objReportFilesRow.Item("Group") = Path.GetFileName(s_Item)
                         objReportFiles.Rows.Add(objReportFilesRow)
                     Next
                 End If
