@@ -29,6 +29,7 @@ Partial Public Class frmReports
 
         ' A blank query name only clears the form.
         If ls_FilterName <> "" Then
+            OleDbDataAdapter1.Fill(dSet, "Qry")
             ' Single quotes are doubled for the Select filter expression, so a name like O'Neil
             ' becomes 'O''Neil'.
             dr_FilterSet = dSet.Tables("Qry").Select("QueryName='" & Replace(ls_FilterName, "'", "''") & "'")
