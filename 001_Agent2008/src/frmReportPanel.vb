@@ -170,8 +170,8 @@ Public Class frmReportPanel
                     QRId.Item("Q1Rangeon") = False
                 End If
 
-                QRId.Item("Q2On") = li_temp
-                QRId.Item("Q2And") = CInt(.chk2.Checked)
+                QRId.Item("Q2On") = CInt(.chk2.Checked)
+                QRId.Item("Q2And") = CInt(.opt2a.Checked)
                 QRId.Item("Q2Field") = Trim(.cmbField2.Text) & ""
                 QRId.Item("Q2RangeType") = .cmbDate2.Text
                 lsFrom = Month(.dateFrom2.Value).ToString & "/" & Microsoft.VisualBasic.Day(.dateFrom2.Value).ToString & "/" & Year(.dateFrom2.Value).ToString
