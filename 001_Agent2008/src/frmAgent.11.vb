@@ -115,7 +115,7 @@ Partial Public Class frmAgent
                             l_strField = Trim(.Rows(l_RowCount)("Q4Field")) & ""
                             l_strFrom = Trim(.Rows(l_RowCount)("Q4From"))
                             l_strTo = Trim(.Rows(l_RowCount)("Q4To"))
-                            l_bIsBoolean = Trim(.Rows(l_RowCount)("Q5And"))
+                            l_bIsBoolean = Trim(.Rows(l_RowCount)("Q4And"))
                             If l_strField <> "" And l_strFrom <> "" And l_strTo <> "" Then
                                 GoTo CheckSinglePageFilter2
                             Else
