@@ -14,7 +14,7 @@ INSERT INTO Company VALUES ('Riverside Engineering Group','120 Main Street','Spr
 
 CREATE TABLE Employee (EmployeeID VARCHAR(15) COLLATE NOCASE PRIMARY KEY, EmpFName VARCHAR(30) COLLATE NOCASE, EmpLName VARCHAR(30) COLLATE NOCASE,
  EmpMI VARCHAR(2) COLLATE NOCASE, EmpTitle VARCHAR(50) COLLATE NOCASE, EmpEmail VARCHAR(100) COLLATE NOCASE, EmpDepartment VARCHAR(50) COLLATE NOCASE,
- Status VARCHAR(15) COLLATE NOCASE, IsSub BIT NOT NULL DEFAULT 0, EmpVac DOUBLE, EmpSick DOUBLE, EmpHol DOUBLE, EmpDateHired DATETIME);
+ Status VARCHAR(15) COLLATE NOCASE, IsSub SMALLINT NOT NULL DEFAULT 0, EmpVac DOUBLE, EmpSick DOUBLE, EmpHol DOUBLE, EmpDateHired DATETIME);
 INSERT INTO Employee VALUES
 ('ADAMS','Alice','Adams','M','Project Manager','alice.adams@example.com','Engineering','Active',0,80,40,64,'2004-03-15'),
 ('BAKER','Brian','Baker','J','Engineer','brian.baker@example.com','Engineering','Active',0,80,40,64,'2006-06-01'),
