@@ -309,9 +309,10 @@ Partial Public Class frmAgentAlert
 		Dim ex As System.Exception
 		Try
 			bCancel = True
-			' Moving focus to a bound control makes the control being edited validate and write
-			' its value, and EndCurrentEdit then commits it to the row, so the duplicate-name
-			' check and the save below see what was typed.
+			' Validating the controls writes every bound value (also those set in code) to the row,
+			' and EndCurrentEdit then commits it, so the duplicate-name check and the save below
+			' see what was typed.
+			Me.ValidateChildren()
 			Me.ActiveControl = chkFilter1
 			If Me.ActiveControl.DataBindings.Count > 0 Then
 				Me.ActiveControl.DataBindings(0).BindingManagerBase.EndCurrentEdit()
