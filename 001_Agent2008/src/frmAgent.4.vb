@@ -517,12 +517,12 @@ Partial Public Class frmAgent
         Dim llDiffSec As Object
         Dim llTmrDif As Object
         Dim ls_tmrNotify As Object
+        ' Checked before Try, so the Finally below does not clear the flag of the run in progress.
+        If gi_TimerinProgress = True Then
+            Exit Sub
+
+        End If
         Try
-
-            If gi_TimerinProgress = True Then
-                Exit Sub
-
-            End If
 
             ' A non-numeric, blank or zero interval turns checking off entirely.
             If Not IsNumeric(txtNotifyMinutes.Text) Then
