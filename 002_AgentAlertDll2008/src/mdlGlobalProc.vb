@@ -310,6 +310,7 @@ Public Module mdlGlobalProc
             R = Nothing
             Exit Function
 FoundRow:
+            gp_FindRow = True
             gridName.Rows.ColumnFilters.Item(SearchField1).FilterConditions.Add(FilterComparisionOperator.Equals, fVal)
             gRow = gridName.Rows.GetRowAtVisibleIndex(0)
             gridName.Rows.ColumnFilters.ClearAllFilters()
