@@ -61,6 +61,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private _toolTip As String = ""
         Friend CheckedValue As Boolean
         Friend TextValue As String = ""
+        Friend Changed As Action
 
         Public ReadOnly Property AppearancesLarge As New AppearancesLarge
         Public ReadOnly Property AppearancesSmall As New AppearancesSmall
@@ -159,8 +160,10 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Return State.CheckedValue
             End Get
             Set(ByVal value As Boolean)
+                If value = State.CheckedValue Then Return
                 State.CheckedValue = value
                 State.Sync()
+                If State.Changed IsNot Nothing Then State.Changed()
             End Set
         End Property
     End Class
@@ -417,6 +420,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             Else
                 item = New ToolStripButton
             End If
+            ' A state button raises ToolClick whenever its Checked state changes, also when set in code.
+            If TypeOf root Is StateButtonTool Then root.State.Changed = Sub() RaiseEvent ToolClick(Me, New ToolClickEventArgs(root))
             If Not TypeOf root Is PopupMenuTool AndAlso Not TypeOf root Is TextBoxTool Then
                 AddHandler item.Click, Sub() OnToolClicked(t, root)
             End If
@@ -427,8 +432,11 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
 
         Private Sub OnToolClicked(ByVal t As ToolBase, ByVal root As ToolBase)
-            If TypeOf root Is StateButtonTool Then CType(root, StateButtonTool).Checked = Not CType(root, StateButtonTool).Checked
-            RaiseEvent ToolClick(Me, New ToolClickEventArgs(t))
+            If TypeOf root Is StateButtonTool Then
+                CType(root, StateButtonTool).Checked = Not CType(root, StateButtonTool).Checked
+            Else
+                RaiseEvent ToolClick(Me, New ToolClickEventArgs(t))
+            End If
         End Sub
     End Class
 End Namespace
