@@ -259,4 +259,136 @@ Public Class MonitoringTests
         Assert.Equal("1", Query(ls_DB, "SELECT SendCount FROM AlertDetails").Rows(0)(0).ToString())
         Assert.Equal("", TakeMessages())
     End Sub
+    ' Job 15: the notification window selects, searches and fits its rows, resets the message,
+    ' and e-mails the selected rows of the tab shown by SMTP with the e-mail settings' keys.
+    <Fact>
+    Public Sub NotificationWindowSelectsSearchesAndMailsReminders()
+        Dim ls_Billing As String = OpenMain("window")
+        For Each ls_Emp As String In {"ADAMS", "BAKER", "CHEN"}
+            AddRule(ls_Emp, 1)
+        Next
+        AddRule("DIAZ", 2)
+        Dim ls_Mail As String = UseSmtpPickup("window")
+        fp_Notify()
+        Ui(Sub()
+               Dim lo_Msg As frmAgentMsg = frmAgentMsg.DefInstance
+               lo_Msg.UltraTabControl1.Tabs("Daily").Selected = True
+               ClickTool(lo_Msg, "kSelNone")
+               Assert.Equal(0, lo_Msg.DailymsgGrid.Selected.Rows.Count)
+               ClickTool(lo_Msg, "kEmail")
+               Assert.Equal("BillQuick Agent: Nothing is selected.", TakeMessages())
+               TypeTool(lo_Msg.TB, "kSearch", "chen")
+               ClickTool(lo_Msg, "kGo")
+               Assert.Equal("CHEN", lo_Msg.DailymsgGrid.ActiveRow.Cells("EmployeeID").Text)
+               TypeTool(lo_Msg.TB, "kSearch", "nobody")
+               ClickTool(lo_Msg, "kGo")
+               Assert.Equal("BillQuick Agent: No matching record exists for that Employee.", TakeMessages())
+               Dim lo_Fit = lo_Msg.DailymsgGrid.DisplayLayout.AutoFitStyle
+               ClickTool(lo_Msg, "kAutofit")
+               Assert.NotEqual(lo_Fit, lo_Msg.DailymsgGrid.DisplayLayout.AutoFitStyle)
+               lo_Msg.MessageTextBox.Text = "Please fill in your time card: "
+               ClickTool(lo_Msg, "kSelectAll")
+               Assert.Equal(3, lo_Msg.DailymsgGrid.Selected.Rows.Count)
+               ClickTool(lo_Msg, "kEmail")
+               Assert.Equal("Email notification sent successfully", lo_Msg.lblstsBar.Text)
+               lo_Msg.ResetButton.PerformClick()
+               Assert.StartsWith("Hello:", lo_Msg.MessageTextBox.Text)
+               lo_Msg.UltraTabControl1.Tabs("Weekly").Selected = True
+               ClickTool(lo_Msg, "kSelectAll")
+               ClickTool(lo_Msg, "kEmail")
+           End Sub)
+        Dim lo_Mails As String() = Mails(ls_Mail)
+        Assert.Equal(4, lo_Mails.Length)
+        For Each ls_To As String In {"alice.adams", "brian.baker", "carol.chen", "daniel.diaz"}
+            Dim ls_One As String = lo_Mails.Single(Function(m) m.Contains("To: " & ls_To & "@example.com"))
+            Assert.Contains("Subject: Reminder - Your BillQuick Time Card", ls_One)
+            Assert.Contains(If(ls_To = "daniel.diaz", "STATUS OF YOUR TIME CARD: Missing for ", "Please fill in your time card: Missing for "), ls_One)
+        Next
+        Assert.Equal("", TakeMessages())
+    End Sub
+    ' Recipients: a row without an address asks for one and refuses a malformed answer; a failing
+    ' address and a missing sender address are reported.
+    <Fact>
+    Public Sub RemindersAskForMissingAddressesAndReportFailures()
+        Dim ls_Billing As String = OpenMain("recipients", "SMTP", "UPDATE Employee SET EmpEmail = NULL WHERE EmployeeID IN ('ADAMS','BAKER'); UPDATE Employee SET EmpEmail = 'carol.chen at example' WHERE EmployeeID = 'CHEN'")
+        For Each ls_Emp As String In {"ADAMS", "BAKER", "CHEN"}
+            AddRule(ls_Emp, 1)
+        Next
+        Dim ls_Mail As String = UseSmtpPickup("recipients")
+        fp_Notify()
+        Dim lo_Asked As New List(Of String)
+        Dim lo_Answers As New Queue(Of String)({"alice@example.com", "brian"})
+        OnDialog = Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                              lo_Asked.Add(f.Controls.OfType(Of Label).First().Text)
+                                                              f.Controls.OfType(Of TextBox).First().Text = lo_Answers.Dequeue()
+                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                                          End Sub))
+        Ui(Sub()
+               Dim lo_Msg As frmAgentMsg = frmAgentMsg.DefInstance
+               lo_Msg.UltraTabControl1.Tabs("Daily").Selected = True
+               Dim lo_Rows = lo_Msg.DailymsgGrid.Rows
+               For li_Row As Integer = 0 To lo_Rows.Count - 1
+                   lo_Rows(li_Row).Selected = lo_Rows(li_Row).Cells("EmployeeID").Text <> "CHEN"
+               Next
+               ClickTool(lo_Msg, "kEmail")
+               Assert.Equal(2, lo_Asked.Count)
+               Assert.StartsWith("Please enter the Email address of the Employee ADAMS.", lo_Asked(0))
+               Assert.Equal("Information: E-mail address must be valid e-mail address format." & vbCr & "For example 'someone@company.example'", TakeMessages())
+               For li_Row As Integer = 0 To lo_Rows.Count - 1
+                   lo_Rows(li_Row).Selected = lo_Rows(li_Row).Cells("EmployeeID").Text = "CHEN"
+               Next
+               ClickTool(lo_Msg, "kEmail")
+               Assert.StartsWith("Billquick Agent: Email to carol.chen at example failed!", TakeMessages())
+               gf_SaveRegSetting("AG90", "frmEmailSettings", "EmailFrom", "")
+               ClickTool(lo_Msg, "kEmail")
+               Assert.Equal("BillQuick Agent: Please specify the Outgoing Email Address in the SMTP Settings form!", TakeMessages())
+           End Sub)
+        Assert.Contains("To: alice@example.com", Mails(ls_Mail).Single())
+    End Sub
+    ' Auto e-mail: with "send e-mail automatically" on, the check e-mails its reminders by itself,
+    ' here by the MAPI method into the mail client's outbox.
+    <Fact>
+    Public Sub AutoEmailSendsTheRemindersByItself()
+        Dim ls_Billing As String = OpenMain("auto", "MAPI")
+        AddRule("BAKER", 1)
+        Dim ls_Outbox As String = Environment.GetEnvironmentVariable("MAPI_OUTBOX_DIR")
+        Dim lo_Before As String() = Directory.GetFiles(ls_Outbox)
+        Ui(Sub() Main.chkSendAutoEmail.Checked = True)
+        fp_Notify()
+        Dim ls_Sent As String = File.ReadAllText(Directory.GetFiles(ls_Outbox).Except(lo_Before).Single())
+        Assert.Contains("To: brian.baker@example.com", ls_Sent)
+        Assert.Contains("Subject: Reminder - Your BillQuick Time Card", ls_Sent)
+        Assert.Contains("STATUS OF YOUR TIME CARD: Missing for " & CStr(fd_Day1), ls_Sent)
+        Ui(Sub() Assert.Equal("Email notification sent successfully", frmAgentMsg.DefInstance.lblstsBar.Text))
+    End Sub
+    ' Never twice at once: while a cycle waits (here for an address its auto e-mail asks for),
+    ' Notify from the tray starts no second check, the window stays busy, the alerts go out once.
+    <Fact>
+    Public Sub ACycleInProgressIsNotStartedAgain()
+        Dim ls_Billing As String = OpenMain("guard", "SMTP", "UPDATE Employee SET EmpEmail = NULL WHERE EmployeeID = 'BAKER'")
+        AddRule("BAKER", 1)
+        UseSmtpPickup("guard")
+        Dim ls_DB As String = PutAlertDB(AppPath)
+        AddAlert(ls_DB, "Big projects", 1, ">", "10000")
+        Dim lo_Seen As New List(Of String)
+        OnDialog = Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                              lo_Seen.Add(Main.Text)
+                                                              If lo_Seen.Count = 1 Then
+                                                                  Main.MnuTimeCard.PerformClick()
+                                                                  Main.MnuTimeCard.PerformClick()
+                                                              End If
+                                                              f.Controls.OfType(Of TextBox).First().Text = "brian@example.com"
+                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                                          End Sub))
+        Ui(Sub()
+               Main.chkSendAutoEmail.Checked = True
+               fi_formLoadCompleted = -1
+               Main.tmrTC.Enabled = True
+           End Sub)
+        WaitFor(Function() PopUps().Count > 0)
+        Threading.Thread.Sleep(1500)
+        Assert.Equal({"BillQuick Agent is checking for Employee time card(busy)"}, lo_Seen)
+        Assert.Equal("1", Query(ls_DB, "SELECT SendCount FROM AlertDetails").Rows(0)(0).ToString())
+        Ui(Sub() Assert.Equal(1, PopUps().Count))
+    End Sub
 End Class
