@@ -182,10 +182,10 @@ Public Class clsBQAlert
                 If sDateFieldName = "" Or IgnoreLastScanDate = "" Or IgnoreLastScanDate = "1" Then
                     sDateFieldName = "01/01/1900"
                 End If
-                ' The unformatted date is kept because the daily-limit check below needs it. The
-                ' quoted copy is only for the query text.
+                ' The stored last-sent date is kept because the daily-limit check below needs it.
+                ' The quoted copy is only for the query text.
                 Dim oldLastAlertDate As String
-                oldLastAlertDate = sDateFieldName
+                oldLastAlertDate = dt.Rows(ii)("LastAlertSentOn") & ""
                 ' CDate parses the stored text using the current culture.
                 sDateFieldName = MakeUSDATE(CDate(sDateFieldName))
                 EMailSendCount = dt.Rows(ii)("SendCount") & ""
@@ -295,8 +295,8 @@ Public Class clsBQAlert
                             sYesSendQueryAction = True
                             ' Daily throttle. If the alert already fired today, it fires again
                             ' only while SendCount is below MaxMessages; on any other day it
-                            ' fires. For example, with MaxMessages 5 and SendCount 5 today, the
-                            ' alert is skipped. In this method SendCount is only ever incremented.
+                            ' fires and its count starts again. For example, with MaxMessages 5
+                            ' and SendCount 5 today, the alert is skipped.
                             If Not sDateFieldName = "" Then
                                 sDateFieldName = sDateFieldName.Replace("'", "")
                                 sDateFieldName = sDateFieldName.Replace("#", "")
@@ -309,6 +309,7 @@ Public Class clsBQAlert
                                     End If
                                 Else
                                     sYesSendQueryAction = True
+                                    EMailSendCount = "0"
                                 End If
                             Else
                                 sYesSendQueryAction = True
