@@ -81,15 +81,6 @@ Friend Module MainWindow
         Throw New TimeoutException()
     End Sub
 
-    ''' <summary>Keeps the UI thread running its messages (timer ticks) for that long.</summary>
-    Public Sub Pump(ByVal ai_Ms As Integer)
-        Dim ld_End As Date = Now.AddMilliseconds(ai_Ms)
-        While Now < ld_End
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     ''' <summary>Adds a monitored employee: frequency 1 daily, 2 weekly, 3 both; days Sun..Sat, "0" off.</summary>
     Public Sub AddRule(ByVal as_Emp As String, ByVal ai_Freq As Integer, Optional ByVal ad_Grace As Double = 0, Optional ByVal as_Days As String = "1111111")
         Dim ls_Days As String = String.Join(",", as_Days.Select(Function(c) c.ToString()))
@@ -112,10 +103,10 @@ Friend Module MainWindow
     End Function
 
     ''' <summary>Sets the keys frmEmailSettings writes, for delivery into a pickup folder; returns the folder.</summary>
-    Public Function UseSmtpPickup(ByVal as_Name As String, Optional ByVal as_From As String = "agent@example.com") As String
+    Public Function UseSmtpPickup(ByVal as_Name As String) As String
         Dim ls_Dir As String = Path.Combine(Root, as_Name, "mail")
         Directory.CreateDirectory(ls_Dir)
-        For Each lo_Pair As String() In {({"EmailFrom", as_From}), ({"SMTPServer", "localhost"}), ({"Authenticate", "True"}), ({"DeliveryMethod", "SPECIFIED PICKUP DIRECTORY"}), ({"PickupDirectory", ls_Dir}), ({"Authentication", "ANONYMOUS"}), ({"UseSSL", "False"})}
+        For Each lo_Pair As String() In {({"EmailFrom", "agent@example.com"}), ({"SMTPServer", "localhost"}), ({"Authenticate", "True"}), ({"DeliveryMethod", "SPECIFIED PICKUP DIRECTORY"}), ({"PickupDirectory", ls_Dir}), ({"Authentication", "ANONYMOUS"}), ({"UseSSL", "False"})}
             gf_SaveRegSetting("AG90", "frmEmailSettings", lo_Pair(0), lo_Pair(1))
         Next
         Return ls_Dir
@@ -125,6 +116,7 @@ Friend Module MainWindow
     Public Function Mails(ByVal as_Dir As String) As String()
         Return Directory.GetFiles(as_Dir, "*.eml").Select(Function(f) File.ReadAllText(f)).ToArray()
     End Function
+
     ''' <summary>Puts AlertDB.mdb into a folder, with the templates of AlertBaseTable.xml loaded by the library's own routine.</summary>
     Public Function PutAlertDB(ByVal as_Dir As String) As String
         Dim ls_File As String = Path.Combine(as_Dir, "AlertDB.mdb")
@@ -143,16 +135,40 @@ Friend Module MainWindow
         Return ls_File
     End Function
 
-    ''' <summary>Adds an active on-screen alert on a template; more columns and their values may follow.</summary>
-    Public Sub AddAlert(ByVal as_DB As String, ByVal as_Name As String, ByVal ai_Type As Integer, ByVal as_Op As String, ByVal as_Value As String, Optional ByVal as_Cols As String = "", Optional ByVal as_Values As String = "")
-        Query(as_DB, "INSERT INTO AlertDetails (Active, HasOnScreenAlert, HasEmailAddressAlert, IgnoreLastScanDate, MaxMessages, AlertName, AlertID, CompFieldOperator, CompValue" & as_Cols & _
-              ") VALUES (1, 1, 0, 0, 5, '" & as_Name & "', " & ai_Type & ", '" & as_Op & "', '" & as_Value & "'" & as_Values & ")")
+    ''' <summary>Adds an active on-screen alert on a template, with the form's defaults, then sets more columns ("Col = value, ...").</summary>
+    Public Sub AddAlert(ByVal as_DB As String, ByVal as_Name As String, ByVal ai_Type As Integer, ByVal as_Op As String, ByVal as_Value As String, Optional ByVal as_Set As String = "")
+        Query(as_DB, "INSERT INTO AlertDetails (Active, HasOnScreenAlert, HasEmailAddressAlert, HasCGAlert, HasEGAlert, HasVGAlert, HasOtherEmailAlert, IgnoreLastScanDate, MaxMessages, " & _
+              "DateOn, DateAnd, FilterOn1, FilterAnd1, FilterOn2, FilterAnd2, FilterOn3, FilterAnd3, FilterOn4, FilterAnd4, AlertName, AlertID, CompFieldOperator, CompValue) " & _
+              "VALUES (1, 1, 0, 0, 0, 0, 0, 0, 5, 0, 1, 0, 1, 0, 1, 0, 1, 0, 1, '" & as_Name & "', " & ai_Type & ", '" & as_Op & "', '" & as_Value & "')")
+        If as_Set <> "" Then Query(as_DB, "UPDATE AlertDetails SET " & as_Set & " WHERE AlertName = '" & as_Name & "'")
     End Sub
 
     ''' <summary>The alert pop-ups open now: alert name => listed items.</summary>
     Public Function PopUps() As Dictionary(Of String, String)
         Return Application.OpenForms.OfType(Of AgentAlertDll2008.frmAlertMsg).ToDictionary(Function(f) f.lblAlertMessage.Text, Function(f) String.Join(",", f.ItemsListBox.Items.Cast(Of Object)))
     End Function
+
+    Public DialogError As Exception
+
+    ''' <summary>Answers the next modal windows with these actions in turn, run once each window's own loop runs.</summary>
+    Public Sub OnDialogs(ByVal ParamArray ao_Actions() As Action(Of Form))
+        Dim lo_Queue As New Queue(Of Action(Of Form))(ao_Actions)
+        DialogError = Nothing
+        OnDialog = Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                              Try
+                                                                  lo_Queue.Dequeue()(f)
+                                                              Catch ex As Exception
+                                                                  DialogError = ex
+                                                                  f.Close()
+                                                              End Try
+                                                          End Sub))
+    End Sub
+
+    ''' <summary>Clicks a link of the explorer bar.</summary>
+    Public Sub ClickLink(ByVal ao_Bar As Control, ByVal as_Text As String)
+        Dim lo_Link As LinkLabel = ao_Bar.Controls.OfType(Of LinkLabel).First(Function(l) l.Text = as_Text)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Link, {EventArgs.Empty})
+    End Sub
 End Module
 
 <Collection("Main window")>

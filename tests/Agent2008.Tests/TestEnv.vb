@@ -4,6 +4,9 @@ Imports System.IO
 Imports System.Threading
 Imports System.Reflection
 
+' The program keeps its state in globals and the registry: test classes run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module TestEnv
     ''' <summary>The tests' folder: HOME's parent (test.runsettings).</summary>
     Public ReadOnly Root As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("HOME"))
