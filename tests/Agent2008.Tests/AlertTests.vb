@@ -69,11 +69,8 @@ Public Class AlertTests
         Dim ls_DB As String = PutAlertDB(Agent2008.AppPath)
         AddAlert(ls_DB, "Big projects", 1, ">", "10000", "HasEmailAddressAlert = 1, HasOtherEmailAlert = 1, OtherEmailAddresses = 'boss@example.com', EmailSubject = 'Big projects', EmailMessageBody = 'See the list.'")
         AddAlert(ls_DB, "Switched off", 1, ">", "0", "Active = 0")
-        Ui(Sub()
-               ClickTool(Main, "kRunAlerts")
-               fi_formLoadCompleted = -1
-               Main.tmrTC.Enabled = True
-           End Sub)
+        Ui(Sub() ClickTool(Main, "kRunAlerts"))
+        StartTimer()
         WaitFor(Function() PopUps().Count > 0)
         Threading.Thread.Sleep(1500)
         Ui(Sub()

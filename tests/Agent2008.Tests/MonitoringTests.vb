@@ -148,6 +148,20 @@ Friend Module MainWindow
         Return Application.OpenForms.OfType(Of AgentAlertDll2008.frmAlertMsg).ToDictionary(Function(f) f.lblAlertMessage.Text, Function(f) String.Join(",", f.ItemsListBox.Items.Cast(Of Object)))
     End Function
 
+    ''' <summary>Starts the monitoring timer as the window's activation does after the login.</summary>
+    Public Sub StartTimer()
+        Ui(Sub()
+               fi_formLoadCompleted = -1
+               Main.tmrTC.Enabled = True
+           End Sub)
+    End Sub
+
+    ''' <summary>Types the answer into an InputBox and clicks OK.</summary>
+    Public Sub Answer(ByVal ao_Box As Form, ByVal as_Text As String)
+        ao_Box.Controls.OfType(Of TextBox).First().Text = as_Text
+        ao_Box.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
     Public DialogError As Exception
 
     ''' <summary>Answers the next modal windows with these actions in turn, run once each window's own loop runs.</summary>
@@ -201,6 +215,7 @@ Public Class MonitoringTests
            End Sub)
         Assert.Equal("", TakeMessages())
     End Sub
+
     ' Daily rule: the check waits for the grace hours, and skips back over non-working days to
     ' the last working day, whose hours alone count.
     <Fact>
@@ -246,6 +261,7 @@ Public Class MonitoringTests
                Assert.Equal("Missing for " & CStr(fd_Day1), Listed(Daily_AgentMsg)("DIAZ"))
            End Sub)
     End Sub
+
     ' Job 13: after the interval the timer checks the time cards, runs the due reports and the
     ' alerts, then counts the next interval down without running them again.
     <Fact>
@@ -256,11 +272,8 @@ Public Class MonitoringTests
         AddAlert(ls_DB, "Big projects", 1, ">", "10000")
         gf_SaveRegSetting("AG90", "frmAgent", "LastTmrProcCall", "")
         Dim lo_Titles As New List(Of String)
-        Ui(Sub()
-               AddHandler Main.TextChanged, Sub() lo_Titles.Add(Main.Text)
-               fi_formLoadCompleted = -1
-               Main.tmrTC.Enabled = True
-           End Sub)
+        Ui(Sub() AddHandler Main.TextChanged, Sub() lo_Titles.Add(Main.Text))
+        StartTimer()
         WaitFor(Function() PopUps().Count > 0)
         Threading.Thread.Sleep(2500)
         Ui(Sub()
@@ -275,6 +288,7 @@ Public Class MonitoringTests
         Assert.Equal("1", Query(ls_DB, "SELECT SendCount FROM AlertDetails").Rows(0)(0).ToString())
         Assert.Equal("", TakeMessages())
     End Sub
+
     ' Job 15: the notification window selects, searches and fits its rows, resets the message,
     ' and e-mails the selected rows of the tab shown by SMTP with the e-mail settings' keys.
     <Fact>
@@ -322,6 +336,7 @@ Public Class MonitoringTests
         Next
         Assert.Equal("", TakeMessages())
     End Sub
+
     ' Recipients: a row without an address asks for one and refuses a malformed answer; a failing
     ' address and a missing sender address are reported.
     <Fact>
@@ -336,8 +351,7 @@ Public Class MonitoringTests
         Dim lo_Answers As New Queue(Of String)({"alice@example.com", "brian"})
         OnDialog = Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
                                                               lo_Asked.Add(f.Controls.OfType(Of Label).First().Text)
-                                                              f.Controls.OfType(Of TextBox).First().Text = lo_Answers.Dequeue()
-                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                                              Answer(f, lo_Answers.Dequeue())
                                                           End Sub))
         Ui(Sub()
                Dim lo_Msg As frmAgentMsg = frmAgentMsg.DefInstance
@@ -361,6 +375,7 @@ Public Class MonitoringTests
            End Sub)
         Assert.Contains("To: alice@example.com", Mails(ls_Mail).Single())
     End Sub
+
     ' Auto e-mail: with "send e-mail automatically" on, the check e-mails its reminders by itself,
     ' here by the MAPI method into the mail client's outbox.
     <Fact>
@@ -377,6 +392,7 @@ Public Class MonitoringTests
         Assert.Contains("STATUS OF YOUR TIME CARD: Missing for " & CStr(fd_Day1), ls_Sent)
         Ui(Sub() Assert.Equal("Email notification sent successfully", frmAgentMsg.DefInstance.lblstsBar.Text))
     End Sub
+
     ' Never twice at once: while a cycle waits (here for an address its auto e-mail asks for),
     ' Notify from the tray starts no second check, the window stays busy, the alerts go out once.
     <Fact>
@@ -393,14 +409,10 @@ Public Class MonitoringTests
                                                                   Main.MnuTimeCard.PerformClick()
                                                                   Main.MnuTimeCard.PerformClick()
                                                               End If
-                                                              f.Controls.OfType(Of TextBox).First().Text = "brian@example.com"
-                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                                              Answer(f, "brian@example.com")
                                                           End Sub))
-        Ui(Sub()
-               Main.chkSendAutoEmail.Checked = True
-               fi_formLoadCompleted = -1
-               Main.tmrTC.Enabled = True
-           End Sub)
+        Ui(Sub() Main.chkSendAutoEmail.Checked = True)
+        StartTimer()
         WaitFor(Function() PopUps().Count > 0)
         Threading.Thread.Sleep(1500)
         Assert.Equal({"BillQuick Agent is checking for Employee time card(busy)"}, lo_Seen)
