@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Threading
 Imports System.Reflection
 
-' The program's state is global: one test at a time.
+' The program keeps its state in globals and the registry: test classes run one after another.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Module TestEnv
@@ -51,6 +51,9 @@ Public Module TestEnv
     End Sub
 
     Private Sub fp_Watch(ByVal sender As Object, ByVal e As EventArgs)
+        ' A window shown again (default instances are reused) is answered again.
+        fo_Seen.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
+        fo_Showing.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each lo_Form As Form In Application.OpenForms.Cast(Of Form).ToList()
             If lo_Form Is fo_Host Or Not lo_Form.Visible Or fo_Seen.Contains(lo_Form) Then Continue For
             ' A dialog is answered one tick after it shows, once its modal loop runs.
