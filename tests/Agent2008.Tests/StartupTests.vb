@@ -33,7 +33,7 @@ Public Class StartupTests
         gb_settings = True
         gb_ClickedFromLoginMenu = True
         Try
-            main()
+            mdlMain.main()
         Finally
             gb_settings = False
             AppPath = ProgramDir
