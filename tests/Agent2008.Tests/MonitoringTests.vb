@@ -29,6 +29,7 @@ Friend Module MainWindow
                gp_WritetoReg("Software\BRINOMEX\AG90", "CHKPWD", "0")
                gp_WritetoReg("Software\BRINOMEX\AG90", "DataProvider", "JET")
                gf_SaveRegSetting("AG90", "GENERAL", "EmailUsing", as_Mail)
+               gf_SaveRegSetting("AG90", "frmAgent", "NotifyMinutes", "60")
                gb_ClickedFromLoginMenu = True
                Agent2008.My.MyProject.Forms.frmLogin = Nothing
                OnDialog = Sub(f) If TypeOf f Is frmLogin Then f.Close()

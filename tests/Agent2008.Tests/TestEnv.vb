@@ -131,6 +131,8 @@ Public Module TestEnv
     ''' Points the program at a billing file and a new Agent database, as main does after its checks.
     ''' </summary>
     Public Sub UseCompany(ByVal as_Billing As String)
+        cnGlobal.Close()
+        ConAG.Close()
         AppPath = ProgramDir
         gs_DataProvider = "JET"
         gs_DBDir = as_Billing
