@@ -108,8 +108,9 @@ Partial Public Class frmAgent
                     GenDeclerations.gs_SecurityOn = fp_isSecurityOn()
                     frmLogin.chkremember.CheckState = 0 'clear security Cache as database has changed
                     'reset data in registry,if changed
-                    gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", GenDeclerations.gs_DBDir)
+                    gp_WritetoReg("software\BRINOMEX\AG90", "Database", GenDeclerations.gs_DBDir)
                     gp_WritetoReg("Software\BRINOMEX\AG90", "DataProvider", "JET")
+                    gp_WritetoReg("software\BRINOMEX\AG90", "CHKSQLSERVER", "0")
                     Me.Close()
                 Else
                     ff_CheckPassword(GenDeclerations.gs_DBDir)

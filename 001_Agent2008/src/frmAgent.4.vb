@@ -475,6 +475,7 @@ Partial Public Class frmAgent
         ElseIf lsKey = "Application Info" Then
             TB1.Tools("kAbout").SharedProps.Enabled = True
 
+            gp_cnGlobal(True, "")
             cmd = New OleDb.OleDbCommand()
             Try
                 With cmd

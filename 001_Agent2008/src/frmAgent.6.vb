@@ -129,7 +129,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS VacTime  FROM TimeEntry "
                 strSQL = strSQL & " WHERE ActivityID=?"
                 strSQL = strSQL & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then
@@ -181,7 +181,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS SicTime  FROM TimeEntry "
                 strSQL = strSQL & " WHERE ActivityID=?"
                 strSQL = strSQL & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then
@@ -222,7 +222,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS HolTime  FROM TimeEntry "
                 strSQL = strSQL & " WHERE ActivityID=?"
                 strSQL = strSQL & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then
@@ -263,7 +263,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS CompTimeA  FROM TimeEntry WHERE TECompTime=" & CStr(-1) & " AND  EmployeeID=?"
             Else
                 strSQL = "SELECT SUM(AHours) AS CompTimeA  FROM TimeEntry WHERE TECompTime=" & CStr(-1) & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then
@@ -302,7 +302,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS CompTimeU  FROM TimeEntry "
                 strSQL = strSQL & " WHERE ActivityID=?"
                 strSQL = strSQL & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then
@@ -343,7 +343,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS OverTime  FROM TimeEntry WHERE TEOT=" & CStr(-1) & " AND  EmployeeID=?"
             Else
                 strSQL = "SELECT SUM(AHours) AS OverTime  FROM TimeEntry WHERE TEOT=" & CStr(-1) & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then
@@ -377,7 +377,7 @@ Partial Public Class frmAgent
                 strSQL = "SELECT SUM(AHours) AS ExtraWork  FROM TimeEntry WHERE TEXtraWork=" & CStr(-1) & " AND  EmployeeID=?"
             Else
                 strSQL = "SELECT SUM(AHours) AS ExtraWork  FROM TimeEntry WHERE TEXtraWork=" & CStr(-1) & " AND  EmployeeID=?"
-                strSQL = strSQL & " AND TEDate >= " & MakeUSDATE(CDate(varDateFrom)) & " AND TEDate <=" & MakeUSDATE(CDate(varDateTo)) & ";"
+                strSQL = strSQL & " AND TEDate >= '" & MakeUSDATE(CDate(varDateFrom)) & "' AND TEDate <='" & MakeUSDATE(CDate(varDateTo)) & "';"
             End If
         Else
             If chkDateFilter.CheckState = CheckState.Unchecked Then

@@ -15,9 +15,6 @@ Friend Module MainWindow
         Dim ls_Dir As String = Path.Combine(Root, as_Name)
         Directory.CreateDirectory(ls_Dir)
         Ui(Sub()
-               For Each lo_Form As Form In Application.OpenForms.Cast(Of Form).ToList()
-                   If TypeOf lo_Form Is frmAgent Or TypeOf lo_Form Is frmAgentMsg Or TypeOf lo_Form Is AgentAlertDll2008.frmAlertMsg Then lo_Form.Dispose()
-               Next
                gb_AgentMsgLoad = False
                gi_TimerinProgress = False
                gb_AfterLoad = True
@@ -30,17 +27,25 @@ Friend Module MainWindow
                gp_WritetoReg("Software\BRINOMEX\AG90", "DataProvider", "JET")
                gf_SaveRegSetting("AG90", "GENERAL", "EmailUsing", as_Mail)
                gf_SaveRegSetting("AG90", "frmAgent", "NotifyMinutes", "60")
-               gb_ClickedFromLoginMenu = True
-               Agent2008.My.MyProject.Forms.frmLogin = Nothing
-               OnDialog = Sub(f) If TypeOf f Is frmLogin Then f.Close()
-               Main = frmAgent.DefInstance
-               Main.Show()
-               gb_ClickedFromLoginMenu = False
-               Main.tmrTC.Enabled = False
+               ShowMain()
            End Sub)
         TakeMessages()
         Return ls_Billing
     End Function
+
+    ''' <summary>A new main window on the company in use, loaded past the login; the windows of the last one go.</summary>
+    Public Sub ShowMain()
+        For Each lo_Form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf lo_Form Is frmAgent Or TypeOf lo_Form Is frmAgentMsg Or TypeOf lo_Form Is AgentAlertDll2008.frmAlertMsg Then lo_Form.Dispose()
+        Next
+        gb_ClickedFromLoginMenu = True
+        Agent2008.My.MyProject.Forms.frmLogin = Nothing
+        OnDialog = Sub(f) If TypeOf f Is frmLogin Then f.Close()
+        Main = frmAgent.DefInstance
+        Main.Show()
+        gb_ClickedFromLoginMenu = False
+        Main.tmrTC.Enabled = False
+    End Sub
 
     ''' <summary>Clicks the tool with this key on a window's toolbars or menus, as the user does.</summary>
     Public Sub ClickTool(ByVal ao_Form As Form, ByVal as_Key As String)
