@@ -67,10 +67,20 @@ Public Module TestEnv
                 lo_Form.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
             ElseIf lo_Form.Modal AndAlso OnDialog IsNot Nothing Then
                 fo_Seen.Add(lo_Form)
+                AddHandler lo_Form.VisibleChanged, AddressOf fp_Forget
                 OnDialog(lo_Form)
 
             End If
         Next
+    End Sub
+
+    ' A dialog hidden and shown again between two ticks (a default instance) is answered again too.
+    Private Sub fp_Forget(ByVal sender As Object, ByVal e As EventArgs)
+        Dim lo_Form As Form = sender
+        If lo_Form.Visible Then Exit Sub
+        RemoveHandler lo_Form.VisibleChanged, AddressOf fp_Forget
+        fo_Seen.Remove(lo_Form)
+        fo_Showing.Remove(lo_Form)
     End Sub
 
     ''' <summary>Runs the action on the UI thread and hands back its exception.</summary>
