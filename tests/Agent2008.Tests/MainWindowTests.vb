@@ -28,15 +28,6 @@ Public Class MainWindowTests
         ClickTool(Main, as_Key)
     End Sub
 
-    ' Raises a control's own event as the user's action would (OnClick, OnLeave, OnDropDownClosed...).
-    Private Shared Sub Raise(ByVal ao_Control As Object, ByVal as_On As String, ByVal ao_Args As EventArgs)
-        Dim lo_Type As Type = ao_Control.GetType()
-        While lo_Type.GetMethod(as_On, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly) Is Nothing
-            lo_Type = lo_Type.BaseType
-        End While
-        lo_Type.GetMethod(as_On, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).Invoke(ao_Control, {ao_Args})
-    End Sub
-
     Private Shared Function Combo() As Infragistics.Win.UltraWinGrid.UltraCombo
         Return Main.Controls.Find("cmbEmp", True)(0)
     End Function

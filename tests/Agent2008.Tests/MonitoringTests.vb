@@ -18,7 +18,6 @@ Friend Module MainWindow
                gb_AgentMsgLoad = False
                gi_TimerinProgress = False
                gb_AfterLoad = True
-               gp_cnGlobal(False)
                UseCompany(ls_Billing)
                AppPath = ls_Dir
                Assert.True(gf_CreateNewFile())
@@ -186,8 +185,17 @@ Friend Module MainWindow
 
     ''' <summary>Clicks a link of the explorer bar.</summary>
     Public Sub ClickLink(ByVal ao_Bar As Control, ByVal as_Text As String)
-        Dim lo_Link As LinkLabel = ao_Bar.Controls.OfType(Of LinkLabel).First(Function(l) l.Text = as_Text)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lo_Link, {EventArgs.Empty})
+        Raise(ao_Bar.Controls.OfType(Of LinkLabel).First(Function(l) l.Text = as_Text), "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Raises a control's own event as the user's action would (OnClick, OnLeave, OnDropDownClosed...).</summary>
+    Public Sub Raise(ByVal ao_Control As Object, ByVal as_On As String, ByVal ao_Args As EventArgs)
+        Dim lo_Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly
+        Dim lo_Type As Type = ao_Control.GetType()
+        While lo_Type.GetMethod(as_On, lo_Flags) Is Nothing
+            lo_Type = lo_Type.BaseType
+        End While
+        lo_Type.GetMethod(as_On, lo_Flags).Invoke(ao_Control, {ao_Args})
     End Sub
 End Module
 

@@ -425,7 +425,7 @@ Public Class ReportTests
         Dim f As frmReports = fp_OpenReports()
         Ui(Sub()
                gf_SaveRegSetting("AG90", "frmAgent", "LastTmrProcCall", "12/1/2026")
-               GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.lblClearAutoRunSetting, {EventArgs.Empty})
+               Raise(f.lblClearAutoRunSetting, "OnClick", EventArgs.Empty)
                Assert.Equal("01/01/1900", gf_GetRegSetting("AG90", "frmAgent", "LastTmrProcCall", ""))
                Assert.StartsWith("Message: Auto run report setting is cleared.", TakeMessages())
            End Sub)

@@ -155,7 +155,7 @@ Public Class StartupTests
                               ElseIf TypeOf f Is frmOpenSQL Then
                                   Dim lo_Open As frmOpenSQL = f
                                   lo_Open.txtServerName.Text = "SRV6"
-                                  GetType(ComboBox).GetMethod("OnDropDown", NonPublic).Invoke(lo_Open.cmbDatabaseNames, {EventArgs.Empty})
+                                  Raise(lo_Open.cmbDatabaseNames, "OnDropDown", EventArgs.Empty)
                                   ls_Listed = String.Join(",", lo_Open.cmbDatabaseNames.Items.Cast(Of Object))
                                   lo_Open.cmbDatabaseNames.Text = "SALES"
                                   f.BeginInvoke(Sub() lo_Open.cmdOK.PerformClick())
