@@ -1010,6 +1010,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub ActivateRow(ByVal row As UltraGridRow) Implements IGridHost.ActivateRow
             Dim i As Integer = GridIndex(row)
             If i < 0 Then Return
+            ' Activating a row doesn't select it; the inner grid selects its current row by itself.
+            Dim wasSelected As Boolean = _dgv.Rows(i).Selected
             _quiet += 1
             Try
                 For Each c As DataGridViewCell In _dgv.Rows(i).Cells
@@ -1018,6 +1020,7 @@ Namespace Infragistics.Win.UltraWinGrid
                         Exit For
                     End If
                 Next
+                _dgv.Rows(i).Selected = wasSelected
             Finally
                 _quiet -= 1
             End Try
@@ -1185,6 +1188,35 @@ Namespace Infragistics.Win.UltraWinGrid
             Get
                 Return New RowsCollection(Me, _layout.Bands(0), _view, Nothing)
             End Get
+        End Property
+
+        ' Blank text clears the selection in every style, so any row can be picked again.
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                If String.IsNullOrEmpty(value) Then SelectedIndex = -1
+                MyBase.Text = value
+                CheckValue()
+            End Set
+        End Property
+
+        ' Mono's list position can't be -1: a first clear moves the selection to row 0, a second one holds.
+        Public Overrides Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(ByVal value As Integer)
+                If value <> -1 Then
+                    MyBase.SelectedIndex = value
+                    Return
+                End If
+                _quiet += 1
+                MyBase.SelectedIndex = -1
+                _quiet -= 1
+                MyBase.SelectedIndex = -1
+            End Set
         End Property
 
         Public ReadOnly Property SelectedRow As UltraGridRow

@@ -113,7 +113,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         End Sub
     End Class
 
-    ' Tab headers are buttons on a strip at the top; the selected tab's page fills the rest and
+    ' Tab headers are buttons on a strip at the top (or left); the selected tab's page fills the rest and
     ' receives the shared controls.
     Public Class UltraTabControl
         Inherits Panel
@@ -143,11 +143,26 @@ Namespace Infragistics.Win.UltraWinTabControl
         Public Property Style As UltraTabControlStyle
         Public ReadOnly Property TabHeaderAreaAppearance As New Appearance
         Public Property TabLayoutStyle As Infragistics.Win.UltraWinTabs.TabLayoutStyle
-        Public Property TabOrientation As Infragistics.Win.UltraWinTabs.TabOrientation
+        Private _orientation As Infragistics.Win.UltraWinTabs.TabOrientation
         Public Property TextOrientation As Infragistics.Win.UltraWinTabs.TextOrientation
         Public Property UseHotTracking As DefaultableBoolean
         Public Property UseOsThemes As DefaultableBoolean
         Public Property ViewStyle As ViewStyle
+
+        ' Left-side tabs: the headers in a column, the pages right of it (the designers place them at 120, 2).
+        Public Property TabOrientation As Infragistics.Win.UltraWinTabs.TabOrientation
+            Get
+                Return _orientation
+            End Get
+            Set(ByVal value As Infragistics.Win.UltraWinTabs.TabOrientation)
+                _orientation = value
+                Dim left As Boolean = value = Infragistics.Win.UltraWinTabs.TabOrientation.LeftTop
+                _strip.LayoutStyle = If(left, ToolStripLayoutStyle.VerticalStackWithOverflow, ToolStripLayoutStyle.HorizontalStackWithOverflow)
+                _strip.AutoSize = Not left
+                _strip.Width = 118
+                _strip.Dock = If(left, DockStyle.Left, DockStyle.Top)
+            End Set
+        End Property
 
         Public ReadOnly Property Tabs As UltraTabsCollection
             Get
@@ -206,9 +221,10 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Protected Overrides Sub OnLayout(ByVal levent As LayoutEventArgs)
             MyBase.OnLayout(levent)
-            Dim top As Integer = _strip.Bottom
+            Dim page As Rectangle = Rectangle.FromLTRB(0, _strip.Bottom, ClientSize.Width, ClientSize.Height)
+            If _strip.Dock = DockStyle.Left Then page = Rectangle.FromLTRB(_strip.Right + 2, 2, ClientSize.Width - 2, ClientSize.Height - 2)
             For Each c As Control In Controls
-                If TypeOf c Is UltraTabPageControl Then c.SetBounds(0, top, ClientSize.Width, Math.Max(0, ClientSize.Height - top))
+                If TypeOf c Is UltraTabPageControl Then c.SetBounds(page.X, page.Y, Math.Max(0, page.Width), Math.Max(0, page.Height))
             Next
         End Sub
     End Class

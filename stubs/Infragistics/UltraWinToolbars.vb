@@ -399,10 +399,13 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Next
                 item = dd
             ElseIf TypeOf root Is TextBoxTool Then
-                Dim box As New ToolStripTextBox
+                Dim box As New SizedTextBox
                 box.MaxLength = CType(root, TextBoxTool).MaxLength
                 Dim w As Integer = If(t.InstanceProps.Width > 0, t.InstanceProps.Width, root.State.Width)
-                If w > 0 Then box.Width = w
+                If w > 0 Then
+                    box.AutoSize = False
+                    box.Width = w
+                End If
                 AddHandler box.TextChanged, Sub()
                                                 root.State.TextValue = box.Text
                                                 root.State.Sync()
@@ -438,5 +441,15 @@ Namespace Infragistics.Win.UltraWinToolbars
                 RaiseEvent ToolClick(Me, New ToolClickEventArgs(t))
             End If
         End Sub
+    End Class
+
+    ' Mono sizes a toolbar text box to its text: one given a width keeps it.
+    Friend Class SizedTextBox
+        Inherits ToolStripTextBox
+
+        Public Overrides Function GetPreferredSize(ByVal constrainingSize As Size) As Size
+            Dim preferred As Size = MyBase.GetPreferredSize(constrainingSize)
+            Return If(AutoSize, preferred, New Size(Width, preferred.Height))
+        End Function
     End Class
 End Namespace
