@@ -443,9 +443,14 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
     End Class
 
-    ' Mono sizes a toolbar text box to its text: one given a width keeps it.
+    ' Mono sizes a toolbar text box to its text, and scales its inner box with the form's font: one given
+    ' a width keeps it.
     Friend Class SizedTextBox
         Inherits ToolStripTextBox
+
+        Public Sub New()
+            AddHandler TextBox.SizeChanged, Sub() If Not AutoSize AndAlso TextBox.Width <> Width Then TextBox.Width = Width
+        End Sub
 
         Public Overrides Function GetPreferredSize(ByVal constrainingSize As Size) As Size
             Dim preferred As Size = MyBase.GetPreferredSize(constrainingSize)
