@@ -49,7 +49,7 @@ Public Class frmOpenDataBase
             ' True.
             fi_formLoadCompleted = 0
 
-            txtServerName.Text = gf_GetfromReg("software\BRINOMEX\AG90", "ServerName")
+            txtServerName.Text = gf_GetfromReg("software\BRINOMEX\AG90", "SERVERNAME")
 
             If UCase(gs_DataProvider) = "SQL" Then
                 cmbDatabase.Text = gf_GetfromReg("software\BRINOMEX\AG90", "Database")
@@ -262,7 +262,7 @@ Public Class frmOpenDataBase
                 End If
                 ' Remember the USERID
                 frmLogin.chkremember.CheckState = CheckState.Unchecked
-                gp_WritetoReg("software\BRINOMEX\AG90", "DataBase", gs_DBDir)
+                gp_WritetoReg("software\BRINOMEX\AG90", "Database", gs_DBDir)
                 gp_WritetoReg("Software\BRINOMEX\AG90", "DataProvider", "JET")
                 gp_WritetoReg("software\BRINOMEX\AG90", "CHKSQLSERVER", "0")
                 gp_WritetoReg("software\BRINOMEX\AG90", "SERVERTYPE", "Standard")
@@ -474,7 +474,7 @@ Public Class frmOpenDataBase
 
                 ' The server name and credentials are saved only for SQL login. With Windows
                 ' authentication the earlier saved values stay as they were.
-                gp_WritetoReg("software\BRINOMEX\AG90", "ServerName", txtServerName.Text.Trim() & "")
+                gp_WritetoReg("software\BRINOMEX\AG90", "SERVERNAME", txtServerName.Text.Trim() & "")
                 gp_WritetoReg("software\BRINOMEX\AG90", "SQLsaID", txtSQLUserID.Text.Trim() & "")
                 gp_WritetoReg("software\BRINOMEX\AG90", "SQLsaPwd", DoEncrypt(txtSQLUserPwd.Text.Trim()) & "")
             End If

@@ -90,7 +90,7 @@ Partial Public Class frmReports
             ' defaulting to 0, 0, 732 x 440. Non-numeric saved values make CInt throw into the
             ' outer Catch.
             If gf_GetRegSetting("AG90", Me.Name, "State", "0") <> "2" Then
-                Me.SetBounds(CInt(gf_GetRegSetting("AG90", Me.Name, "Left", "0")), CInt(gf_GetRegSetting("AG90", Me.Name, "Top", "0")), CInt(gf_GetRegSetting("AG90", Me.Name, "Width", "732")), CInt(gf_GetRegSetting("AG90", Me.Name, "height", "440")))
+                Me.SetBounds(CInt(gf_GetRegSetting("AG90", Me.Name, "Left", "0")), CInt(gf_GetRegSetting("AG90", Me.Name, "Top", "0")), CInt(gf_GetRegSetting("AG90", Me.Name, "Width", "732")), CInt(gf_GetRegSetting("AG90", Me.Name, "Height", "440")))
                 System.Windows.Forms.Application.DoEvents()
             Else
                 Me.WindowState = FormWindowState.Maximized

@@ -100,7 +100,7 @@ Public Class MainWindowTests
         MakeBilling("open-sql-co", "srv6", "Riverside")
         MakeBilling("open-sql-old", "srv6", "Old")
         Query(Path.Combine(Environment.GetEnvironmentVariable("SQLSERVER_STANDIN_DIR"), "srv6", "Old.db"), "UPDATE Miscellaneous SET VersionNum = '8.00'")
-        Dim ls_Catalogs As String = "", ls_Ok As String = "", lb_Open As Boolean, lb_Login As Boolean
+        Dim ls_Catalogs As String = "", ls_Ok As String = "", lb_Open As Boolean, lb_Login As Boolean, ls_Start As String = ""
         Ui(Sub()
                OnDialog = Sub(f)
                               If TypeOf f Is frmLogin Then lb_Login = True
@@ -118,6 +118,8 @@ Public Class MainWindowTests
                                            lo_Dialog.cmbDatabase.Text = "Old"
                                            lo_Dialog.cmdOk.PerformClick()
                                            ls_Ok = TakeMessages()
+                                           ' What the next start reads (mdlMain): the server and catalog picked here.
+                                           ls_Start = Reg("CHKSQLSERVER") & " " & Reg("SERVERNAME") & " " & Reg("Database")
                                            lb_Open = lo_Dialog.Visible
                                            lo_Dialog.cmdCancel.PerformClick()
                                        End Sub)
@@ -129,6 +131,7 @@ Public Class MainWindowTests
         Assert.Equal("Old,Riverside", ls_Catalogs)
         Assert.Contains("Database indicates version number: 8.00", ls_Ok)
         Assert.Contains("The BillQuick Database file could not be loaded!", ls_Ok)
+        Assert.Equal("1 srv6 Old", ls_Start)
         Assert.True(lb_Open)
         Assert.True(lb_Login)
     End Sub
