@@ -248,8 +248,8 @@ Partial Public Class frmAgent
             'Release the DLL handles and Close CRPE engine
             If gi_EndApp = -1 Then
                 crwrap.PECloseEngine() 'close CRPE engine
-                PrinterDefault.FreeLibrary(hCRPEMod)
-                PrinterDefault.FreeLibrary(hCRWRAPMod)
+                If hCRPEMod <> 0 Then PrinterDefault.FreeLibrary(hCRPEMod)
+                If hCRWRAPMod <> 0 Then PrinterDefault.FreeLibrary(hCRWRAPMod)
             End If
 
             ' Bounds are written only for a normal window. After a hidden or minimized close, the

@@ -59,6 +59,8 @@ Partial Public Class frmAgent
             ' The saved size and position are applied only when the last state was not Maximized.
             ' The current values act as defaults, so the first run keeps the designer layout.
             If gf_GetRegSetting("AG90", Me.Name, "State", CStr(FormWindowState.Normal)) <> CStr(FormWindowState.Maximized) Then
+                ' Mono centres a CenterScreen window after Load, over a position restored here.
+                If gf_GetRegSetting("AG90", Me.Name, "Top", "") <> "" Then Me.StartPosition = FormStartPosition.Manual
                 Me.Top = CInt(gf_GetRegSetting("AG90", Me.Name, "Top", CStr(Me.Top)))
                 Me.Left = CInt(gf_GetRegSetting("AG90", Me.Name, "Left", CStr(Me.Left)))
                 Me.Width = CInt(gf_GetRegSetting("AG90", Me.Name, "Width", CStr(Me.Width)))

@@ -125,8 +125,8 @@ Partial Public Class frmAgent
             ' runs.
             Try
                 crwrap.PECloseEngine()
-                PrinterDefault.FreeLibrary(hCRPEMod)
-                PrinterDefault.FreeLibrary(hCRWRAPMod)
+                If hCRPEMod <> 0 Then PrinterDefault.FreeLibrary(hCRPEMod)
+                If hCRWRAPMod <> 0 Then PrinterDefault.FreeLibrary(hCRWRAPMod)
                 gp_GetCompanyInfo()
                 frmLogin.ShowDialog()
 

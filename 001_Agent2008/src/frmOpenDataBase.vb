@@ -271,8 +271,8 @@ Public Class frmOpenDataBase
                 ' dialog opens.
                 Me.Close()
                 PECloseEngine()
-                Call FreeLibrary(hCRPEMod)
-                Call FreeLibrary(hCRWRAPMod)
+                If hCRPEMod <> 0 Then Call FreeLibrary(hCRPEMod)
+                If hCRWRAPMod <> 0 Then Call FreeLibrary(hCRWRAPMod)
 
                 frmLogin.ShowDialog()
             Else

@@ -211,26 +211,11 @@ Module regDeclarations
     End Function
 
     ''' <summary>
-    ''' Uses the raw API with the caller's path under HKEY_CURRENT_USER. Unlike gp_SetDBtoRegistry,
-    ''' the value is not cut at Chr(0), and results are not checked.
+    ''' Writes the caller's path under HKEY_CURRENT_USER as gp_WritetoReg does (the advapi32 calls
+    ''' are Windows-only). Unlike gp_SetDBtoRegistry, the value is not cut at Chr(0).
     ''' </summary>
     Public Sub gp_WritetoReg_Local(ByRef BufferString As String, ByRef TheKey As String, ByRef TheKeyValue As String)
-        Dim lResult As Integer
-        Dim lKeyHandle As Integer
-        Dim lValueType As Integer
-        Dim lValue As String
-        Dim strVal As String
-        Dim strKey As String
-
-        strKey = BufferString
-        lResult = RegCreateKeyEx(HKEY_CURRENT_USER, strKey, 0, "", 0, KEY_ALL_ACCESS, 0, lKeyHandle, lValueType)
-        strVal = TheKey
-        lValue = TheKeyValue
-        lResult = RegSetValueEx(lKeyHandle, strVal, 0, 1, lValue, Len(lValue) + 1)
-
-        RegCloseKey(HKEY_CURRENT_USER)
-        RegCloseKey(lKeyHandle)
-
+        gp_WritetoReg(BufferString, TheKey, TheKeyValue)
     End Sub
 
     ''' <summary>

@@ -1,9 +1,8 @@
 Imports System.IO
-Imports System.Reflection
 
 ' The main window's jobs (JOBS.md 5, 6, 8-12, 24-30) behind the licence check: the window as
 ' frmAgent_Load loads it, past the login, then its own menus, toolbar, tabs, buttons and tray menu.
-' Closing it for good ends the process here (FreeLibrary and the Run key are Win32), so no test does.
+' Exit closes it for good and saves its settings.
 <Collection("Main window")>
 Public Class MainWindowTests
     Private Shared Function LoadMain(ByVal as_Name As String) As String
@@ -439,10 +438,28 @@ Public Class MainWindowTests
                gi_TimerinProgress = False
                Assert.Equal("", TakeMessages())
                Assert.True(Main.Visible)
+               ' Exit for good: the window closes and writes its settings, read back at the next start.
+               Dim lo_Bounds As Rectangle = Main.Bounds
                Main.chkSkipWarning.Checked = True
-               GetType(frmAgent).GetMethod("fp_Exit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
+               Main.chkSendAutoEmail.Checked = True
+               Main.chkStartup.Checked = True
+               Main.SetBounds(lo_Bounds.X + 20, lo_Bounds.Y + 10, lo_Bounds.Width + 30, lo_Bounds.Height + 40)
+               ConAG.Close() : cnGlobal.Close()
+               Click("mnuExit")
                Assert.Equal(-1, gi_EndApp)
+               Assert.True(Main.IsDisposed)
                gi_EndApp = 0
+               Assert.Equal(AppPath & "\Agent2008", gf_GetfromReg("Software\Microsoft\Windows\CurrentVersion\Run", "AG90"))
+               Reload()
+               Assert.True(Main.chkSendAutoEmail.Checked)
+               Assert.Equal(New Rectangle(lo_Bounds.X + 20, lo_Bounds.Y + 10, lo_Bounds.Width + 30, lo_Bounds.Height + 40), Main.Bounds)
+               Main.chkSendAutoEmail.Checked = False
+               Main.chkStartup.Checked = False
+               Main.SetBounds(lo_Bounds.X, lo_Bounds.Y, lo_Bounds.Width, lo_Bounds.Height)
+               For Each ls_Name As String In {"Top", "Left", "Width", "Height"}
+                   gf_SaveRegSetting("AG90", "frmAgent", ls_Name, CStr(CallByName(lo_Bounds, ls_Name, CallType.Get)))
+               Next
+               gf_SaveRegSetting("AG90", "GENERAL", "SendAutoEmail", "0")
            End Sub)
         Assert.Equal("", TakeMessages())
     End Sub
