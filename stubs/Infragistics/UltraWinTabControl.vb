@@ -122,6 +122,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         Private ReadOnly _strip As New ToolStrip
         Private ReadOnly _tabs As UltraTabsCollection
         Private _selected As UltraTab
+        Private _orientation As Infragistics.Win.UltraWinTabs.TabOrientation
 
         Public Event SelectedTabChanged(ByVal sender As Object, ByVal e As SelectedTabChangedEventArgs)
 
@@ -143,7 +144,6 @@ Namespace Infragistics.Win.UltraWinTabControl
         Public Property Style As UltraTabControlStyle
         Public ReadOnly Property TabHeaderAreaAppearance As New Appearance
         Public Property TabLayoutStyle As Infragistics.Win.UltraWinTabs.TabLayoutStyle
-        Private _orientation As Infragistics.Win.UltraWinTabs.TabOrientation
         Public Property TextOrientation As Infragistics.Win.UltraWinTabs.TextOrientation
         Public Property UseHotTracking As DefaultableBoolean
         Public Property UseOsThemes As DefaultableBoolean
