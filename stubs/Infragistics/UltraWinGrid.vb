@@ -779,6 +779,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _quiet As Integer
         Private _lastActive As UltraGridRow
         Private _selectPending As Boolean
+        Private _clicked As Boolean
 
         Public Event InitializeLayout(ByVal sender As Object, ByVal e As InitializeLayoutEventArgs)
         Public Event AfterRowActivate(ByVal sender As Object, ByVal e As EventArgs)
@@ -1043,12 +1044,21 @@ Namespace Infragistics.Win.UltraWinGrid
             If _quiet = 0 Then CheckActive()
         End Sub
 
-        ' Only the user's own selecting (the grid has focus) counts, not the grid following its data. The
+        ' Only the user's own selecting (a click on the grid, or keys while it has focus) counts, not the grid
+        ' following its data. Mono may leave a clicked grid unfocused (after a modal dialog has closed). The
         ' event comes once per action, after the click has also moved the active row.
         Private Sub _dgv_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _dgv.SelectionChanged
-            If _quiet > 0 OrElse Not _dgv.Focused OrElse _selectPending Then Return
+            If _quiet > 0 OrElse Not (_dgv.Focused OrElse _clicked) OrElse _selectPending Then Return
             _selectPending = True
             BeginInvoke(New MethodInvoker(AddressOf RaiseSelectChange))
+        End Sub
+
+        Private Sub _dgv_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles _dgv.MouseDown
+            _clicked = True
+        End Sub
+
+        Private Sub _dgv_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles _dgv.MouseUp
+            _clicked = False
         End Sub
 
         Private Sub RaiseSelectChange()
