@@ -14,10 +14,10 @@ Module PrinterDefault
         Dim TempText As String
         Dim i As Integer
         Dim dwReserved As Object
-        ' Buffer of 260 characters for the API to fill; Trim strips the unused space padding.
+        ' Buffer of 260 characters for the API to fill; the path ends at the first null character.
         TempText = Space(260)
         If SHGetFolderPath(1, CSIDL_PROGRAM_FILES_COMMON Or i, -1, dwReserved, TempText) = 0 Then
-            GetProgfilesCommonFolderPath = TempText.Trim
+            GetProgfilesCommonFolderPath = TempText.Split(Chr(0))(0).Trim
         Else
             GetProgfilesCommonFolderPath = ""
         End If
