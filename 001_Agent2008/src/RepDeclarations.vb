@@ -124,7 +124,7 @@ Module Repdeclarations
             For tableNum = 0 To PEGetNTables(newPrintJob) - 1
                 ' The call returns 0 when the table location cannot be read.
                 If PEGetNthTableLocation(newPrintJob, tableNum, pPEConnectionInfo) = 0 Then
-                    Exit Sub
+                    GoTo ShowPrintError
                 End If
 
                 ' Every table, and every subreport table below, gets the same connect string.
@@ -132,7 +132,7 @@ Module Repdeclarations
                 retVal = PESetNthTableLocation(newPrintJob, tableNum, pPEConnectionInfo)
 
                 If retVal <> 1 Then
-                    Exit Sub
+                    GoTo ShowPrintError
                 End If
 
 
@@ -154,7 +154,7 @@ Module Repdeclarations
                     retcode = PESetFormula(newPrintJob, ls_formulaName(i) & Chr(0), ls_formulaValue(i))
                     If retcode <> 1 Then
 
-                        Exit Sub
+                        GoTo ShowPrintError
                     End If
                 Next
             End If
@@ -171,7 +171,7 @@ Module Repdeclarations
                         ' formula-text outputs both land in retcode and are discarded.
                         errorCode = PEGetNthFormula(newPrintJob, i, errorStart, ErrorLen, retcode, retcode)
                         If errorCode <> 1 Then
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
 
                         'Get formula name text
@@ -180,7 +180,7 @@ Module Repdeclarations
                         ' the text into it.
                         errorCode = crvbHandleToBStr(formulaName, errorStart, ErrorLen)
                         If errorCode <> 1 Then
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
 
                         ' Must have this syntax for formula name. Place the name of the formula and then "\0" to end the text.
@@ -255,7 +255,7 @@ Module Repdeclarations
                     ' handle and length.
                     retcode = PEGetSelectionFormula(newPrintJob, errorStart, ErrorLen)
                         If retcode <> 1 Then
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
 
                         ' The buffer is one character longer than the text; Trim removes the
@@ -263,7 +263,7 @@ Module Repdeclarations
                         FName = New String(" ", ErrorLen + 1)
                         retcode = PEGetHandleString(errorStart, FName, ErrorLen)
                         If retcode <> 1 Then
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
 
                         selectionFormula = Trim(FName) & ""
@@ -300,7 +300,7 @@ Module Repdeclarations
             retcode = PESetSelectionFormula(newPrintJob, ls_SelectionFormula)
             If retcode <> 1 Then
 
-                Exit Sub
+                GoTo ShowPrintError
             End If
 
             End If
@@ -340,16 +340,16 @@ Module Repdeclarations
 
                         For tableNum = 0 To PEGetNTables(crute) - 1
                             If PEGetNthTableLocation(crute, tableNum, pPEConnectionInfoSub) = 0 Then
-                                ' This early exit, like the others in this routine, leaves without
-                                ' the error message or PEClosePrintJob at the end.
-                                Exit Sub
+                                ' This early exit, like the others in this routine, goes to the
+                                ' error message and PEClosePrintJob at the end.
+                                GoTo ShowPrintError
                             End If
 
                             pPEConnectionInfoSub.ConnectBuffer = ls_ConnectStringForReports
                             retVal = PESetNthTableLocation(crute, tableNum, pPEConnectionInfoSub)
 
                             If retVal <> 1 Then
-                                Exit Sub
+                                GoTo ShowPrintError
                             End If
 
                         Next tableNum
@@ -361,12 +361,13 @@ Module Repdeclarations
                 End If
             Next nsubs
 
+            retcode = 1
             Select Case UCase(Trim(PRorPV))
                 Case "PR"
                     crute = PEOutputToPrinter(newPrintJob, 1)
                     If crute <> 1 Then
 
-                        Exit Sub
+                        GoTo ShowPrintError
                     End If
 
                 Case "PV"
@@ -401,7 +402,7 @@ Module Repdeclarations
                     ' A result of 0 means the preview window could not be opened.
                     If crute = 0 Then
 
-                        Exit Sub
+                        GoTo ShowPrintError
                     End If
 
                 Case "EMAIL"
@@ -413,8 +414,8 @@ Module Repdeclarations
             End Select
 
 
-                ' retcode holds whatever the last engine call before the output step returned; for
-                ' "PV" that is PESetWindowOptions. The job starts only when retcode equals 1. The
+                ' retcode is set to 1 before the output step; for "PV" it then holds the result of
+                ' PESetWindowOptions. The job starts only when retcode equals 1. The
                 ' "EMAIL" and "PDF" helpers keep their own retcode, so their results do not reach
                 ' this test.
                 If retcode = 1 Then
@@ -439,6 +440,7 @@ Module Repdeclarations
             End If
 
         End If 'priv job is >= 1
+ShowPrintError:
 
 
         'SET ERROR MESSAGE AND DISPLAY IT 
@@ -1047,7 +1049,7 @@ Module Repdeclarations
 
             For tableNum = 0 To PEGetNTables(newPrintJob) - 1
                 If PEGetNthTableLocation(newPrintJob, tableNum, pPEConnectionInfo) = 0 Then
-                    Exit Sub
+                    GoTo ShowPrintError
                 End If
                 If fConnectionDirect = True Then 'WE NOTED ON 8/2/04 WE DO A DB CONNECTION
                     'RECONNECT WHEN DATABASE IS STRING INSTEAD OF PASSING POINTER IN *.RPT???
@@ -1059,7 +1061,7 @@ Module Repdeclarations
                 retVal = PESetNthTableLocation(newPrintJob, tableNum, pPEConnectionInfo)
 
                 If retVal <> 1 Then
-                    Exit Sub
+                    GoTo ShowPrintError
                 End If
 
             Next tableNum
@@ -1078,7 +1080,7 @@ Module Repdeclarations
                         retcode = PESetFormula(newPrintJob, ls_formulaName(i) & Chr(0), ls_formulaValue(i))
                         If retcode <> 1 Then
 
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
                     Next
                 End If
@@ -1094,7 +1096,7 @@ Module Repdeclarations
                             errorCode = PEGetNthFormula(newPrintJob, i, errorStart, ErrorLen, retcode, retcode)
                             If errorCode <> 1 Then
 
-                                Exit Sub
+                                GoTo ShowPrintError
                             End If
 
                             'Get formula name text
@@ -1102,7 +1104,7 @@ Module Repdeclarations
                             errorCode = crvbHandleToBStr(formulaName, errorStart, ErrorLen)
                             If errorCode <> 1 Then
 
-                                Exit Sub
+                                GoTo ShowPrintError
                             End If
 
                             ' Must have this syntax for formula name. Place the name of the formula and then "\0" to end the text.
@@ -1162,14 +1164,14 @@ Module Repdeclarations
                         retcode = PEGetSelectionFormula(newPrintJob, errorStart, ErrorLen)
                         If retcode <> 1 Then
 
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
                         FValue = New String(" ", ErrorLen + 1)
 
                         retcode = PEGetHandleString(errorStart, FValue, ErrorLen)
                         If retcode <> 1 Then
 
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
 
 
@@ -1219,7 +1221,7 @@ Module Repdeclarations
 
                     If retcode <> 1 Then
 
-                        Exit Sub
+                        GoTo ShowPrintError
                     End If
                 End If
 
@@ -1261,7 +1263,7 @@ Module Repdeclarations
 
                             For tableNum = 0 To PEGetNTables(crute) - 1
                                 If PEGetNthTableLocation(crute, tableNum, pPEConnectionInfoSub) = 0 Then
-                                    Exit Sub
+                                    GoTo ShowPrintError
                                 End If
 
                                 pPEConnectionInfoSub.ConnectBuffer = ls_ConnectStringForReports
@@ -1270,7 +1272,7 @@ Module Repdeclarations
 
                                 If retVal <> 1 Then
 
-                                    Exit Sub
+                                    GoTo ShowPrintError
                                 End If
 
                             Next tableNum
@@ -1294,7 +1296,7 @@ Module Repdeclarations
 
                         If crute <> 1 Then
 
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
                     Case "PV"
                         'SET APPEARANCE
@@ -1326,19 +1328,17 @@ Module Repdeclarations
                         crute = PEOutputToWindow(newPrintJob, ls_ReportFile, 0, 0, frmPreview.Width - 5, frmPreview.Height - 25, &H10000000, frmPreview.Handle.ToInt32)
                         If crute = 0 Then
 
-                            Exit Sub
+                            GoTo ShowPrintError
                         End If
                     Case "EMAIL"
                         'call print emailer
                         If gs_EmailUsing = "MAPI" Then
                             Call gp_EmailReport(newPrintJob, emailString)
                         ElseIf gs_EmailUsing = "SMTP" Then
-                            ' String.Replace is case-sensitive, so only a lowercase ".rpt" is
-                            ' swapped. For example, "Time.rpt" gives "Time.pdf". The report path
-                            ' must contain ".rpt" in lowercase for the PDF to get a name of its
-                            ' own.
+                            ' The report file's extension, in any case, is swapped for ".pdf".
+                            ' For example, "Time.rpt" gives "Time.pdf".
                             Dim AttachFile As String = ls_ReportFile
-                            AttachFile = AttachFile.Replace(".rpt", ".pdf")
+                            AttachFile = System.IO.Path.ChangeExtension(AttachFile, ".pdf")
                             ' This opens a second, separate print job on the same file and exports
                             ' it to AttachFile. A count of 0 skips the caller formulas but still
                             ' fills the report's own formulas. ls_SelectionFormula already holds
@@ -1356,16 +1356,16 @@ Module Repdeclarations
                 End Select
 
 
-                ' A database that fails verification leaves here without a message.
+                ' A database that fails verification goes to the error message below.
                 retcode = PEVerifyDatabase(newPrintJob)
                 If retcode <> 1 Then
 
-                    Exit Sub
+                    GoTo ShowPrintError
                 End If
                 retcode = PEStartPrintJob(newPrintJob, -1)
                 If retcode <> 1 Then
 
-                    Exit Sub
+                    GoTo ShowPrintError
                 End If
 ' The SMTP path jumps here to close the job and restore the cursor.
 PrintOutTo:
@@ -1374,6 +1374,7 @@ PrintOutTo:
                 Exit Sub
             End If
         End If
+ShowPrintError:
 
         If ReportNumber = -1 Then
             errorCode = PEGetErrorCode(crute)

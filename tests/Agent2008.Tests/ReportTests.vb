@@ -354,6 +354,16 @@ Public Class ReportTests
         Dim ls_Mapi As String = Directory.GetFiles(Environment.GetEnvironmentVariable("MAPI_OUTBOX_DIR")).Select(Function(s) File.ReadAllText(s)).Single(Function(m) m.Contains("filename=Hours.txt"))
         Assert.Contains("To: boss@example.com", ls_Mapi)
 
+        ' A report whose extension is upper case is e-mailed as its own PDF and kept.
+        File.Copy(Path.Combine(Flat, "Hours.rpt"), Path.Combine(Flat, "Upper.RPT"), True)
+        Query(AgentDb, "UPDATE Report SET QueryReportName = 'Upper.RPT'")
+        Query(AgentDb, "UPDATE AutoRunSettings SET ProcessOn = '" & Today.AddDays(-1).ToString("yyyy-MM-dd") & "'")
+        Ui(Sub()
+               gs_EmailUsing = "SMTP"
+               fp_AutoReport()
+           End Sub)
+        Assert.True(File.Exists(Path.Combine(Flat, "Upper.RPT")))
+
         Query(AgentDb, "UPDATE Report SET DBName = '" & Path.Combine(Root, "moved.mdb") & "', IsBQDB = 0")
         Query(AgentDb, "UPDATE AutoRunSettings SET ProcessOn = '" & Today.AddDays(-1).ToString("yyyy-MM-dd") & "', ActionPrint = -1, ActionEmail = 0")
         Ui(Sub() fp_AutoReport())
