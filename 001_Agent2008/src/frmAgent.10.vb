@@ -147,7 +147,7 @@ Partial Public Class frmAgent
                 ' The file check applies only to Jet databases (IsBQDB 0 or 1). SQL Server rows
                 ' skip it. Exit Sub abandons every row and prints nothing, though Finally still
                 ' resets the cursor.
-                If (Not (System.IO.File.Exists(l_dtRow.Rows(i).Item("DBName"))) And (l_dtRow.Rows(i).Item("IsBQDB") = 0 Or l_dtRow.Rows(i).Item("IsBQDB") = 1)) Then
+                If ls_UDDB <> "" AndAlso (Not (System.IO.File.Exists(l_dtRow.Rows(i).Item("DBName"))) And (l_dtRow.Rows(i).Item("IsBQDB") = 0 Or l_dtRow.Rows(i).Item("IsBQDB") = 1)) Then
                     MessageBox.Show("Agent could not found the database: (" & l_dtRow.Rows(i).Item("DBName") & ")" & vbNewLine & "selected for the report: (" & ls_ReportName & ")" & vbNewLine & "Please make sure database selected in Reports Scheduler database options section for this report is not relocated or deleted", "BillQuick Agent 2008", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
@@ -301,13 +301,13 @@ Partial Public Class frmAgent
                 ' messages during the wait.
                 While lvar_JobStat = 2
 
-                    lvar_JobStat = crwrap.PEGetJobStatus(l_hJob, l_JobInfo)
+                    lvar_JobStat = crwrap.PEGetJobStatus(li_PrintJob, l_JobInfo)
                     System.Windows.Forms.Application.DoEvents()
                 End While
+                crwrap.PEClosePrintJob(li_PrintJob)
 
             Next
             l_dtRow = Nothing
-            crwrap.PEClosePrintJob(l_hJob)
 LeaveMe:
             ' Single-element printer and driver arrays are passed with no names filled in.
             Dim ls_TmpPrn(0) As String
@@ -316,6 +316,7 @@ LeaveMe:
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor      'show cursor and doevents to allow processing of pending events 
 
+            If ls_RptFileName = "" Then Exit Sub
 			' 01/31/08 needed the exception to carry on reports
 			Select Case ls_PRorPV
 				' Printing is skipped when Err.Number is 48. Preview has no such check.
