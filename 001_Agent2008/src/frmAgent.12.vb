@@ -501,9 +501,8 @@ EventExitSub:
     Private Sub cmdAutoUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAutoUpdate.Click
         Try
             Dim DirDlg As New FolderBrowserDialog
-            ' Cancel on a new dialog leaves SelectedPath empty, and that empty path is what gets
-            ' saved.
-            DirDlg.ShowDialog()
+            ' Cancel on a new dialog leaves SelectedPath empty, so the folder is saved only on OK.
+            If DirDlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             txtAutoUpdatefolder.Text = DirDlg.SelectedPath
             gf_SaveRegSetting("AG90", "GENERAL", "UPDATE_FOLDER", txtAutoUpdatefolder.Text.Trim)
         Catch exExcep As Exception
