@@ -187,9 +187,9 @@ Partial Public Class frmAgent
             End If
 
             Try
-                ' Only the day-of-month parts are compared. A stored value whose day is on or
-                ' after today's day is cleared, and the blank is turned into 01/01/1900 below.
-                If DateValue(gs_LastTmrProcCall).Day >= (DateValue(CStr(Now)).Day) Then
+                ' A stored value dated before the first day of the current month is cleared,
+                ' and the blank is turned into 01/01/1900 below.
+                If DateValue(gs_LastTmrProcCall) < DateSerial(Now.Year, Now.Month, 1) Then
                     gs_LastTmrProcCall = ""   ' ''change it to a blank string
                 End If
             Catch ex As Exception

@@ -280,11 +280,11 @@ Public Class MonitoringTests
     ' alerts, then counts the next interval down without running them again.
     <Fact>
     Public Sub TheTimerRunsTheCheckReportsAndAlertsOncePerInterval()
+        gf_SaveRegSetting("AG90", "frmAgent", "LastTmrProcCall", "")
         Dim ls_Billing As String = OpenMain("cycle")
         AddRule("BAKER", 1)
         Dim ls_DB As String = PutAlertDB(AppPath)
         AddAlert(ls_DB, "Big projects", 1, ">", "10000")
-        gf_SaveRegSetting("AG90", "frmAgent", "LastTmrProcCall", "")
         Dim lo_Titles As New List(Of String)
         Ui(Sub() AddHandler Main.TextChanged, Sub() lo_Titles.Add(Main.Text))
         StartTimer()
