@@ -95,7 +95,7 @@ Partial Public Class frmAgent
             GenDeclerations.gs_DataProvider = "JET"
             'Choose the new database to work with
             GenDeclerations.fs_dbdir = Trim(gf_OpenFile(1, ls_File, "Open BillQuick Agent Database"))
-            If GenDeclerations.fs_dbdir = "" Then Exit Function
+            If GenDeclerations.fs_dbdir = "" Then GenDeclerations.gs_DataProvider = fs_DataProviderSave : Exit Function
             ' Paths are compared trimmed and case-insensitively, so picking the current file again
             ' with different casing does not count as a switch.
             If GenDeclerations.fs_dbdir.Trim().ToUpper() <> GenDeclerations.gs_DBDir.Trim().ToUpper() Then
@@ -637,7 +637,7 @@ Partial Public Class frmAgent
                                 chkDaily.Checked = 1
                                 chkWeekly.Checked = 1
                         End Select
-                        ' A null grace shows as "0"; the HrsOn columns below get no such check.
+                        ' A null grace shows as "0"; a null HrsOn column below shows as empty.
                         If IsDBNull(dtrReader("DailyGrace")) Then
                             txtDailyGrace.Text = "0"
                         Else
@@ -657,25 +657,25 @@ Partial Public Class frmAgent
                         ' The wd columns go straight into CheckState, so stored values must be 0,
                         ' 1 or 2 (Unchecked, Checked, Indeterminate).
                         chkDaySun.CheckState = dtrReader("wdSunday")
-                        txtSunHrs.Text = dtrReader("HrsOnSun")
+                        txtSunHrs.Text = dtrReader("HrsOnSun") & ""
 
                         chkDayMon.CheckState = dtrReader("wdMonday")
-                        txtMonHrs.Text = dtrReader("HrsOnMon")
+                        txtMonHrs.Text = dtrReader("HrsOnMon") & ""
 
                         chkDayTue.CheckState = dtrReader("wdTuesday")
-                        txtTueHrs.Text = dtrReader("HrsOnTue")
+                        txtTueHrs.Text = dtrReader("HrsOnTue") & ""
 
                         chkDayWed.CheckState = dtrReader("wdWednesday")
-                        txtWedHrs.Text = dtrReader("HrsOnWed")
+                        txtWedHrs.Text = dtrReader("HrsOnWed") & ""
 
                         chkDayThur.CheckState = dtrReader("wdThursday")
-                        txtThuHrs.Text = dtrReader("HrsOnThu")
+                        txtThuHrs.Text = dtrReader("HrsOnThu") & ""
 
                         chkDayFri.CheckState = dtrReader("wdFriday")
-                        txtFriHrs.Text = dtrReader("HrsOnFri")
+                        txtFriHrs.Text = dtrReader("HrsOnFri") & ""
 
                         chkDaySat.CheckState = dtrReader("wdSaturday")
-                        txtSatHrs.Text = dtrReader("HrsOnSat")
+                        txtSatHrs.Text = dtrReader("HrsOnSat") & ""
                     End While
                 Catch ex As Exception
                 Finally
