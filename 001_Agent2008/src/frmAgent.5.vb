@@ -46,9 +46,14 @@ Partial Public Class frmAgent
             End If
         End If
 
+        txtNBTime.Text = ""
+        txtBillHrs.Text = ""
+        lblUnBilledHrs.Text = ""
+        txtpBillHrs.Text = ""
+        txtpNBTime.Text = ""
         gp_cnGlobal(True, "")
-        ' If this query fails, the error is dropped and txtNBTime keeps its earlier text. The
-        ' later queries still run.
+        ' If this query fails, the error is shown and the totals stay blank. The
+        ' later queries do not run.
         Try
             Dim getUnBilledHours1 As OleDbCommand = New OleDbCommand(strSqlBill, cnGlobal)
             ' OleDb binds "?" placeholders by position, not by name. Only the employee is bound;
@@ -67,6 +72,8 @@ Partial Public Class frmAgent
             getUnBilledHours1.Dispose()
             getUnBilledHours1 = Nothing
         Catch eW As Exception
+            MsgBox(eW.Message)
+            Exit Sub
         Finally
             If Not rstTime1 Is Nothing Then rstTime1.Close()
             rstTime1 = Nothing
@@ -85,6 +92,8 @@ Partial Public Class frmAgent
             getUnBilledHours1.Dispose()
             getUnBilledHours1 = Nothing
         Catch eW As Exception
+            MsgBox(eW.Message)
+            Exit Sub
         Finally
             If Not rstTime3 Is Nothing Then rstTime3.Close()
             rstTime3 = Nothing
@@ -103,6 +112,7 @@ Partial Public Class frmAgent
             getUnBilledHours11.Dispose()
             getUnBilledHours11 = Nothing
         Catch eW As Exception
+            MsgBox(eW.Message)
         Finally
             If Not rstTime11 Is Nothing Then rstTime11.Close()
             rstTime11 = Nothing
