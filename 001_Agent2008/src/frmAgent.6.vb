@@ -98,8 +98,9 @@ Partial Public Class frmAgent
             cmEmp.Dispose()
             cmEmp = Nothing
         Catch ex As Exception
+            Exit Sub
         Finally
-            clsRs.Close()
+            If clsRs IsNot Nothing Then clsRs.Close()
             clsRs = Nothing
         End Try
 
@@ -119,6 +120,7 @@ Partial Public Class frmAgent
         ' varDateFrom holds either a Date or short-date text, so it goes through text and CDate,
         ' which parses in the current culture. If several employee rows are read, the last one
         ' wins. The picker shows the computed start even when the filter is off.
+        If varDateFrom Is Nothing Then Exit Sub
         datefrom.Value = CDate(varDateFrom.ToString)
         ' The provider name is compared upper-cased, so any casing of SQL picks the SQL Server
         ' text; any other value gets Access syntax.
@@ -170,7 +172,7 @@ Partial Public Class frmAgent
             ' The reader is closed before the next command runs, since OleDb does not take a
             ' second command on the connection while a reader is open. Errors in the block are
             ' swallowed, so the box keeps its earlier value and the next total still runs.
-            clsRsVac.Close()
+            If clsRsVac IsNot Nothing Then clsRsVac.Close()
             clsRsVac = Nothing
         End Try
 
@@ -210,7 +212,7 @@ Partial Public Class frmAgent
 
         Catch ex As Exception
         Finally
-            clsRsSick.Close()
+            If clsRsSick IsNot Nothing Then clsRsSick.Close()
             clsRsSick = Nothing
         End Try
 
@@ -251,7 +253,7 @@ Partial Public Class frmAgent
 
         Catch ex As Exception
         Finally
-            clsRsHol.Close()
+            If clsRsHol IsNot Nothing Then clsRsHol.Close()
             clsRsHol = Nothing
         End Try
 
@@ -289,7 +291,7 @@ Partial Public Class frmAgent
             cmEmp = Nothing
         Catch ex As Exception
         Finally
-            clsRsCompTimeA.Close()
+            If clsRsCompTimeA IsNot Nothing Then clsRsCompTimeA.Close()
             clsRsCompTimeA = Nothing
         End Try
 
@@ -332,7 +334,7 @@ Partial Public Class frmAgent
             cmEmp = Nothing
         Catch ex As Exception
         Finally
-            clsRsCompTimeU.Close()
+            If clsRsCompTimeU IsNot Nothing Then clsRsCompTimeU.Close()
             clsRsCompTimeU = Nothing
         End Try
 
@@ -368,7 +370,7 @@ Partial Public Class frmAgent
             cmEmp = Nothing
         Catch ex As Exception
         Finally
-            clsRsOT.Close()
+            If clsRsOT IsNot Nothing Then clsRsOT.Close()
             clsRsOT = Nothing
         End Try
 
@@ -402,7 +404,7 @@ Partial Public Class frmAgent
             cmEmp = Nothing
         Catch ex As Exception
         Finally
-            clsRsET.Close()
+            If clsRsET IsNot Nothing Then clsRsET.Close()
             clsRsET = Nothing
         End Try
     End Sub
