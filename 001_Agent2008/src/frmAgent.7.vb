@@ -294,7 +294,7 @@ Partial Public Class frmAgent
 		If txtNotifyMinutes.Text = "" Then GoTo skip
 		' With Option Strict Off the text is compared as a number, and the check uses the text
 		' before the pressed key is added.
-		If Trim(txtNotifyMinutes.Text) > 34627 Then txtNotifyMinutes.Text = ""
+		If Trim(txtNotifyMinutes.Text) > 32767 Then txtNotifyMinutes.Text = ""
 skip: 
 		If KeyAscii = 0 Then
 			eventArgs.Handled = True
@@ -411,10 +411,10 @@ skip:
 		' strResult will contain the securiuty list
 		' return 0 for success else 1 and strMsg contains the error message
 		Dim ors_tmp As OleDb.OleDbCommand
+		Dim cnCustSec As OleDb.OleDbConnection
 		Try
 			
 			Dim strSQL As String
-			Dim cnCustSec As OleDb.OleDbConnection
 			
 			' Form the SQL
 			strSQL = "SELECT Settings FROM SecurityTable WHERE ModuleID="
@@ -477,6 +477,9 @@ skip:
 		Finally
 			If Not ors_tmp Is Nothing Then
 				ors_tmp = Nothing
+			End If
+			If Not cnCustSec Is Nothing Then
+				cnCustSec.Close()
 			End If
 		End Try
 	End Function
