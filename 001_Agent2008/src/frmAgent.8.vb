@@ -129,6 +129,7 @@ Partial Public Class frmAgent
                         ' The first date from fp_CheckDailyDay that falls on a working day (wd
                         ' flag = 1) is the day checked. That day's HrsOn value is the expected
                         ' total.
+                        dblHrs = 0
                         For i_Loop = 1 To 7
                             d_StartWeek = fp_CheckDailyDay(sCFDC, rsTC_MySQL, d_StartWeek)
                             sCFDC = Weekday(d_StartWeek, FirstDayOfWeek.Sunday)
@@ -377,7 +378,7 @@ SkipWeeks:
                             rowGrid("EmpEmail") = (dsEmp_MySQL.Tables("Employee").Rows(l_counter_email).Item("EmpEmail") & "")
                             ' -1 is the stored true value. Any other value, including empty, sets
                             ' False.
-                            If (dsEmp_MySQL.Tables("Employee").Rows(l_counter_email).Item("IsSub") & "") = -1 Then
+                            If Val(dsEmp_MySQL.Tables("Employee").Rows(l_counter_email).Item("IsSub") & "") = -1 Then
                                 rowGrid("IsSub") = True
                             Else
                                 rowGrid("IsSub") = False
