@@ -178,21 +178,21 @@ Partial Public Class frmAgent
 							lvar_PrintMethod = ""
 						End If
 						
-						' A report error jumps past the ProcessOn update. This report and all rows
-						' after it stay due until the next timer tick.
+						' A report error skips the ProcessOn update. This report stays due until
+						' the next timer tick.
 						If lb_RptErr Then
 							lb_RptErr = False
-							GoTo PROC_ERR
+							Continue For
 						End If
 						
 						' Recipients from the direct list and from each group lookup are joined
 						' into one comma-separated list.
-						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionEmail") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("Emailto") <> "" Then
+						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionEmail") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("Emailto") & "" <> "" Then
 							lstr_EmailList = Trim(ldt_AutoRunSettings.Rows(li_LoopNdx).Item("Emailto"))
 							li_ReportID = ldt_AutoRunSettings.Rows(li_LoopNdx).Item("QueryID")
 						End If
 						
-						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionEmpGps") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailEmpGps") <> "" Then
+						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionEmpGps") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailEmpGps") & "" <> "" Then
 							ls_groups = Trim(ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailEmpGps"))
 							lstr_TempMsg = ff_groupEmailAddresses(ls_groups)
 							li_ReportID = ldt_AutoRunSettings.Rows(li_LoopNdx).Item("QueryID")
@@ -205,7 +205,7 @@ Partial Public Class frmAgent
 							End If
 						End If
 						
-						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionclientGps") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailclientGps") <> "" Then
+						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionclientGps") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailclientGps") & "" <> "" Then
 							ls_groups = Trim(ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailclientGps"))
 							lstr_TempMsg = ff_groupClientAddresses(ls_groups)
 							li_ReportID = ldt_AutoRunSettings.Rows(li_LoopNdx).Item("QueryID")
@@ -216,7 +216,7 @@ Partial Public Class frmAgent
 							End If
 						End If
 						
-						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionEmailEmplTitle") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailEmplTitles") <> "" Then
+						If ldt_AutoRunSettings.Rows(li_LoopNdx).Item("ActionEmailEmplTitle") = -1 And ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailEmplTitles") & "" <> "" Then
 							ls_groups = Trim(ldt_AutoRunSettings.Rows(li_LoopNdx).Item("EmailEmplTitles"))
 							lstr_TempMsg = ff_titleEmpAddresses(ls_groups)
 							li_ReportID = ldt_AutoRunSettings.Rows(li_LoopNdx).Item("QueryID")
@@ -242,7 +242,7 @@ Partial Public Class frmAgent
 						
 						' Only today's date is stored. A DAILY report run late at night is
 						' therefore due again just after midnight.
-						ls_SQLString = "UPDATE AutoRunSettings SET ProcessOn ='" & Now.Date & "' WHERE QueryID = " & li_ReportID & ""
+						ls_SQLString = "UPDATE AutoRunSettings SET ProcessOn ='" & Now.Date & "' WHERE QueryID = " & ldt_AutoRunSettings.Rows(li_LoopNdx).Item("QueryID") & ""
 						cmdCom = New OleDbCommand(ls_SQLString, ConAG)
 						
 						cmdCom.CommandText = ls_SQLString
