@@ -481,7 +481,7 @@ Public Class frmAgentMsg
             ' Only the first recCount slots are sent. The arrays have one more slot than the
             ' selected row count, and any skipped row leaves its slot unused.
             For nCount = 0 To recCount - 1
-                Dim mailOutlook As New MailMessage(regEmailFrom, recAddress(nCount), Subject, (Body(nCount)))
+                Using mailOutlook As New MailMessage(regEmailFrom, recAddress(nCount), Subject, (Body(nCount)))
                 smtpMail.UseDefaultCredentials = False
 
                 ' The authentication, port, delivery and credential settings are read again for
@@ -541,7 +541,7 @@ Public Class frmAgentMsg
                                     If stAuthentication <> "" Then SmtpNetworkCredential.UserName = stAuthentication
                                     stAuthentication = gf_GetRegSetting("AG90", "frmEmailSettings", "UserPassword", "")
                                     If stAuthentication <> "" Then SmtpNetworkCredential.Password = DoDecrypt(stAuthentication)
-                                    smtpMail.Credentials.GetCredential(ls_ActiveServer, CInt(ls_activePort), "NTLM")
+                                    If SmtpNetworkCredential.UserName <> "" Then smtpMail.Credentials = SmtpNetworkCredential
 
                             End Select
                         End If
@@ -550,9 +550,10 @@ Public Class frmAgentMsg
 
                 'UseSSL
                 stAuthentication = gf_GetRegSetting("AG90", "frmEmailSettings", "UseSSL", "")
-                smtpMail.EnableSsl = CBool(stAuthentication)
+                smtpMail.EnableSsl = (stAuthentication <> "" AndAlso CBool(stAuthentication))
 
                 smtpMail.Send(mailOutlook)
+                End Using
             Next
             ai_status = 1
             Return ai_status
@@ -566,6 +567,7 @@ Public Class frmAgentMsg
             Return ai_status
         Finally
             Cursor.Current = Cursors.Default
+            smtpMail.Dispose()
         End Try
 
     End Function
@@ -577,10 +579,12 @@ Public Class frmAgentMsg
     Private Function sendBRINOMEXMessages(ByVal UserName As String, ByVal Pwd As String, ByRef recName() As String, ByRef recAddress() As String, ByVal recCount As Short, ByVal Subject As String, ByRef Body As String()) As Short
         Dim nCount As Short
         Dim ai_status As Short
+        Dim msmapi As AxMSMAPI.AxMAPISession = Nothing
+        Dim mailOutlook As AxMSMAPI.AxMAPIMessages = Nothing
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim msmapi As New AxMSMAPI.AxMAPISession
-            Dim mailOutlook As New AxMSMAPI.AxMAPIMessages
+            msmapi = New AxMSMAPI.AxMAPISession
+            mailOutlook = New AxMSMAPI.AxMAPIMessages
             ' Both ActiveX controls are created in code, not on the form, so their handles must be
             ' created before any property is set.
             msmapi.CreateControl()
@@ -620,6 +624,11 @@ Public Class frmAgentMsg
             Return ai_status
         Finally
             Cursor.Current = Cursors.Default
+            If msmapi IsNot Nothing Then
+                If ai_status <> 1 AndAlso msmapi.SessionID <> 0 Then msmapi.SignOff()
+                msmapi.Dispose()
+            End If
+            If mailOutlook IsNot Nothing Then mailOutlook.Dispose()
         End Try
 
     End Function
