@@ -67,11 +67,13 @@ Partial Public Class frmLogin
             txtUserID.Text = MyTrim(txtUserID.Text)
             If txtUserID.Text = String.Empty Then
                 MessageBox.Show("Please provide UserID!", "Login Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
             If txtUserID.Text.IndexOf("'") <> -1 Then
                 MessageBox.Show("Invalid use of character ' in the User ID.", "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -320,9 +322,11 @@ Partial Public Class frmLogin
                 Me.cmdok.Enabled = True
                 Me.cmdcancel.BringToFront()
                 Me.cmdcancel.Enabled = False
+                fp_CheckUser = False
                 Exit Function
             End If
         Catch ex As Exception
+            fp_CheckUser = False
             Call gp_ExceptionHandler(ex, False, "BillQuick Agent 2008")
         End Try
     End Function
@@ -397,6 +401,7 @@ Partial Public Class frmLogin
             ff_getSecuritySettings = 1 'Error
         Finally
             If Not cm Is Nothing Then cm = Nothing
+            If Not objConnect Is Nothing Then objConnect.Close()
         End Try
     End Function
 #End Region
