@@ -55,8 +55,8 @@ Public Class frmOpenDataBase
                 cmbDatabase.Text = gf_GetfromReg("software\BRINOMEX\AG90", "Database")
             End If
 
-            gp_WritetoReg("software\BRINOMEX\AG90", "SQLsaID", txtSQLUserID.Text.Trim & "")
-            gp_WritetoReg("software\BRINOMEX\AG90", "SQLsaPwd", DoEncrypt(txtSQLUserPwd.Text.Trim) & "")
+            If txtSQLUserID.Text.Trim <> "" Then gp_WritetoReg("software\BRINOMEX\AG90", "SQLsaID", txtSQLUserID.Text.Trim & "")
+            If txtSQLUserPwd.Text.Trim <> "" Then gp_WritetoReg("software\BRINOMEX\AG90", "SQLsaPwd", DoEncrypt(txtSQLUserPwd.Text.Trim) & "")
             'TopLevel Form
             If gf_GetRegSetting("AG90", Me.Name, "State", "0") <> "2" Then
                 ' The current designer bounds are the defaults, so missing registry keys leave the
@@ -92,7 +92,7 @@ Public Class frmOpenDataBase
                 If cmbDatabase.Text = "" Then cmbDatabase.Text = gf_GetfromReg("software\BRINOMEX\BQ90", "InitialCatalog")
                 If txtServerName.Text = "" Then txtServerName.Text = gf_GetfromReg("software\BRINOMEX\BQ90", "DataSource")
 
-                chkUseWinAuth.CheckState = gf_GetfromReg("Software\BRINOMEX\AG90", "UseWinAuth")
+                chkUseWinAuth.CheckState = CType(CInt(Val(gf_GetfromReg("Software\BRINOMEX\AG90", "UseWinAuth"))), CheckState)
             End If
 
 
@@ -103,6 +103,7 @@ Public Class frmOpenDataBase
                     Return
                 End If
             Else
+                lssql = MyTrim(gs_DBDir)
                 If lssql = "" Then
                     MessageBox.Show("Please select the BillQuick Database File.", "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
@@ -172,10 +173,9 @@ Public Class frmOpenDataBase
             gs_LastTmrProcCall = gf_GetRegSetting("AG90", Me.Name, "LastTmrProcCall", "01/01/1900")
 
             Try
-                ' Only the day of the month is compared, not month or year. When the stored day is
-                ' the same as or later than today's day, the value is cleared and becomes the
-                ' 01/01/1900 default below.
-                If (DateValue(gs_LastTmrProcCall).Day >= (DateValue(CStr(Now)).Day)) Then
+                ' A stored value dated before the first day of the current month is cleared and
+                ' becomes the 01/01/1900 default below.
+                If DateValue(gs_LastTmrProcCall) < DateSerial(Now.Year, Now.Month, 1) Then
                     gs_LastTmrProcCall = ""
                 End If
             Catch ex As Exception
@@ -254,7 +254,7 @@ Public Class frmOpenDataBase
             gs_DBDir = Trim(gf_OpenFile(1, ls_AppPathOld, "Open BillQuick Agent Database"))
             If gs_DBDir = "" Then Exit Sub
 
-            gs_DataProvider = "SQL"
+            gs_DataProvider = "JET"
 
             If gf_CheckValidDB(gs_DBDir, False, "") Then
                 'Logoff User
@@ -367,6 +367,9 @@ Public Class frmOpenDataBase
             Exit Sub
         End If
 
+        mySQLServer.Close() 'Close the connection
+        mySQLServer = Nothing
+
         conDBbackend = New OleDb.OleDbConnection
 
         On Error Resume Next
@@ -376,7 +379,13 @@ Public Class frmOpenDataBase
             ' every database on the server.
             conDBbackend.ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtServerName.Text.Trim() & ";Initial Catalog=;Integrated Security = SSPI;"
         Else
-            conDBbackend.ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtServerName.Text.Trim() & ";Initial Catalog=;User ID=" & txtSQLUserID.Text.Trim() & ";Password=" & txtSQLUserPwd.Text.Trim() & ";"
+            Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
+            lcsb("Provider") = "SQLOLEDB"
+            lcsb("Data Source") = txtServerName.Text.Trim()
+            lcsb("Initial Catalog") = ""
+            lcsb("User ID") = txtSQLUserID.Text.Trim()
+            lcsb("Password") = txtSQLUserPwd.Text.Trim()
+            conDBbackend.ConnectionString = lcsb.ConnectionString
         End If
 
         conDBbackend.Open()
