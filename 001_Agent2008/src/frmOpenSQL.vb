@@ -88,6 +88,7 @@ Public Class frmOpenSQL
         loServer = New SQLDMO.SQLServer
 ' Retry target after the password is recovered from BQSTable or entered by the user.
 LoginFailedRet_OpenSql:
+        On Error GoTo OpenSQL_Err 'On Error Statement - Start Block
         ' A failed login raises -2147203048, which sends control to the recovery branch in
         ' OpenSQL_Err.
         loServer.Connect((ls_ServerName), ("BillQuickSQL"), (ls_saPwd))
@@ -102,8 +103,8 @@ LoginFailedRet_OpenSql:
         ' If using Windows Authentication, setup the connection string differently
         '--------------------------------------------------------------------------
         Dim ls_SQL As String
-        ' Errors here no longer reach OpenSQL_Err. The Resume Next set above carries on with the
-        ' next statement.
+        ' The Resume Next set above carries on with the next statement. A failed open is checked
+        ' after the block and sent to OpenSQL_Err.
         With lo_Conn
             ' Uses the UseWinAuth value already saved in the registry, not the checkbox. The
             ' checkbox is written only near the end of a successful OK. Any value other than "0"
@@ -118,6 +119,7 @@ LoginFailedRet_OpenSql:
             '-------------------------------------------------------------------------------
             .Open()
         End With
+        If Err.Number <> 0 Then GoTo OpenSQL_Err
         lo_Conn.Close()
         lo_Conn = Nothing
 
@@ -190,8 +192,7 @@ OpenSQL_Err:
         If Err.Number = -2147221504 Then
             MessageBox.Show("BillQuick Agent can not find the specified SQL server" + Chr(13) & Chr(10) & _
                  "Please enter a valid Server name and try again", "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ' LoginFailedRet ends with End, which closes the whole application, not just this
-            ' dialog.
+            ' LoginFailedRet ends with Exit Sub, which leaves this dialog open for another try.
             Resume LoginFailedRet
         End If
 
@@ -272,7 +273,7 @@ EncryptPwd:
                     ' Retries the DMO login with the plain password the user typed.
                     GoTo LoginFailedRet_OpenSql
                 Else
-                    Resume LoginFailed_1
+                    GoTo LoginFailed_1
                 End If
             End If
             li_LoginFailedCount = li_LoginFailedCount + 1
@@ -299,7 +300,7 @@ EncryptPwd:
             ls_SQL = "Select ParamValue from BQSTable WHERE ParamName = 'BQDBPassword'"
             lo_AdoCmd = New System.Data.OleDb.OleDbCommand(ls_SQL, lo_AdoConn)
             On Error Resume Next 'On Error Statement - Start Block
-            li_Check = lo_AdoCmd.ExecuteScalar()
+            li_Check = Len(lo_AdoCmd.ExecuteScalar() & "")
             lo_AdoCmd.Cancel()
             Err.Clear()
 
@@ -325,7 +326,7 @@ EncryptPwd:
 
 LoginFailed_1:
                 MessageBox.Show("Login failed for user '" & ls_saID & "'. Please provide correct userid and password", "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Resume LoginFailedRet
+                GoTo LoginFailedRet
             End If
         End If
 
@@ -350,7 +351,7 @@ LoginFailedRet:
             lo_Conn = Nothing
         End If
 
-        End
+        Exit Sub
     End Sub
 
     ''' <summary>
@@ -445,6 +446,8 @@ LoginFailedRet:
                 Next li_Counter2
             End If
         Next li_Counter
+        loServer.Close()
+        loServer = Nothing
         Cursor.Current = Cursors.Default
         Exit Sub
 

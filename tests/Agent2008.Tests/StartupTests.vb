@@ -137,7 +137,7 @@ Public Class StartupTests
         Dim ls_Server As String = Path.Combine(Environment.GetEnvironmentVariable("SQLSERVER_STANDIN_DIR"), "SRV6")
         Query(Path.Combine(ls_Server, "Other.db"), "DELETE FROM sysusers WHERE name LIKE '%SQL'")
         Dim ls_Listed As String = ""
-        Dim ls_Shown As String = ""
+        Dim ls_Shown As String = "", ls_Refused As String = ""
         Ui(Sub()
                Ag90("UseWinAuth", "0")
                Ag90("SQLsaPwd", "")
@@ -157,8 +157,13 @@ Public Class StartupTests
                                   lo_Open.txtServerName.Text = "SRV6"
                                   Raise(lo_Open.cmbDatabaseNames, "OnDropDown", EventArgs.Empty)
                                   ls_Listed = String.Join(",", lo_Open.cmbDatabaseNames.Items.Cast(Of Object))
-                                  lo_Open.cmbDatabaseNames.Text = "SALES"
-                                  f.BeginInvoke(Sub() lo_Open.cmdOK.PerformClick())
+                                  lo_Open.cmbDatabaseNames.Text = "NOPE"
+                                  f.BeginInvoke(Sub()
+                                                    lo_Open.cmdOK.PerformClick()
+                                                    ls_Refused = TakeMessages()
+                                                    lo_Open.cmbDatabaseNames.Text = "SALES"
+                                                    lo_Open.cmdOK.PerformClick()
+                                                End Sub)
                               End If
                           End Sub
                Using lo_Wizard As New FrmStartUp
@@ -167,6 +172,7 @@ Public Class StartupTests
                gb_restart = False
                Assert.Equal("", TakeMessages())
                Assert.Equal("SALES", ls_Listed)
+               Assert.Contains("Cannot open database ""NOPE""", ls_Refused)
                Assert.Equal("SRV6 / SALES", ls_Shown)
                Assert.Equal("1", gf_GetRegSetting("AG90", "", "CHKSQLSERVER", ""))
                Assert.Equal("Connecting to SQL Server please wait...", lo_Status.lblStatus.Text)
