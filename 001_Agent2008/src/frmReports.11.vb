@@ -33,6 +33,7 @@ Partial Public Class frmReports
             ' Single quotes are doubled for the Select filter expression, so a name like O'Neil
             ' becomes 'O''Neil'.
             dr_FilterSet = dSet.Tables("Qry").Select("QueryName='" & Replace(ls_FilterName, "'", "''") & "'")
+            If dr_FilterSet.Length = 0 Then lblReport.Text = fs_ReportWanted : Exit Sub
             ls_TableName = dr_FilterSet(0).Item("QueryID") & ""
             If dr_FilterSet.Length > 0 Then
                 ls_TableName = dr_FilterSet(0).Item("QueryID") & ""
@@ -60,6 +61,7 @@ Partial Public Class frmReports
                     fs_QueryReportPath = ls_reportdir
                 End If
 
+                fs_ReportWanted = dr_FilterSet(0).Item("QueryReportName") & ""
                 lblReport.Text = fs_ReportWanted
 
                 ' IsBQDB codes: 0 and 1 are Access files using txtPwd, 2 and 3 are SQL Server
@@ -302,8 +304,7 @@ Partial Public Class frmReports
             cmbTo4.text = dr_FilterSet(0).Item("Q4To") & ""
             cmbTo5.text = dr_FilterSet(0).Item("Q5To") & ""
             cmbTo6.text = dr_FilterSet(0).Item("Q6To") & ""
-            ' The report name is read again here and the label refreshed, because the label was
-            ' set earlier from the previous value.
+            ' The report name is read again here and the label refreshed.
             fs_ReportWanted = dr_FilterSet(0).Item("QueryReportName") & ""
             optQSa.Checked = dr_FilterSet(0).Item("QSand")
             optQSo.Checked = dr_FilterSet(0).Item("QSOn")
