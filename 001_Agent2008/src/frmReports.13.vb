@@ -155,7 +155,7 @@ Partial Public Class frmReports
 		Call gp_SetColorScheme(sender, True, False, True, True, 10, 0)
 		fp_SetGridlayout(e)
 		
-		gridFileList.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Report File Name"
+		If IsSubDir_Reports = False Then gridFileList.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Report File Name"
 		
 	End Sub
 	
@@ -318,6 +318,7 @@ Partial Public Class frmReports
 			dsEmailGroups.Dispose()
 			daEmailGroups.Dispose()
 		Catch ex As Exception
+			gp_ExceptionHandler(ex, False, "BillQuick Agent 2008")
 		Finally
 		End Try
 	End Sub
