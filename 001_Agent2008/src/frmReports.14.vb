@@ -161,10 +161,10 @@ Partial Public Class frmReports
     End Sub
     Private Sub cmbSQLDB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSQLDB.Click
         ' The database list is rebuilt only after the server name has changed since the last fill.
-        ' IsDirty is set only by txtDBSQLServerName_TextChanged.
+        ' IsDirty is set by txtDBSQLServerName_TextChanged, and again when a fill exits for missing fields.
         If IsDirty = True Then
-            fp_populateDBNames()
             IsDirty = False
+            fp_populateDBNames()
         End If
     End Sub
     Private Sub fp_populateDBNames()
@@ -175,23 +175,29 @@ Partial Public Class frmReports
         Dim TableTable As DataTable
         Dim sdb As String
 
-        ' Both the server name and the user ID must be present, or the dropdown is closed and left
-        ' as it is.
-        If txtDBSQLServerName.Text.Trim = "" Or txtSQLUserID.Text.Trim = "" Then
+        ' The server name, and the user ID unless Windows authentication is checked, must be
+        ' present, or the dropdown is closed and left as it is until the next click.
+        If txtDBSQLServerName.Text.Trim = "" Or (chkUseWinAuth.Checked = False And txtSQLUserID.Text.Trim = "") Then
             cmbSQLDB.DroppedDown = False
+            IsDirty = True
             Exit Sub
         End If
 
         Cursor.Current = Cursors.WaitCursor
         On Error Resume Next
         With ADOX_DataBase
-            ' The auth mode here comes from the registry, not from chkUseWinAuth. Any value other
-            ' than "0" selects integrated security. Server name and user ID are still required by
-            ' the check above, even when integrated security will be used.
-            If gf_GetfromReg("Software\BRINOMEX\AG90", "UseWinAuth") <> "0" Then
+            ' The auth mode here comes from chkUseWinAuth, as in ff_ValidateConnectivity. When it
+            ' is checked, integrated security is used and the user ID is not required.
+            If chkUseWinAuth.Checked = True Then
                 .ConnectionString = "Provider=SQLOLEDB;Data Source=" & (txtDBSQLServerName.Text.Trim) & ";Initial Catalog=;Integrated Security = SSPI;"
             Else
-                .ConnectionString = "Provider=SQLOLEDB;Data Source=" & (txtDBSQLServerName.Text.Trim) & ";Initial Catalog=;User ID=" & (txtSQLUserID.Text.Trim) & ";Password=" & (txtSQLUserPwd.Text.Trim) & ";"
+                Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
+                lcsb("Provider") = "SQLOLEDB"
+                lcsb("Data Source") = txtDBSQLServerName.Text.Trim
+                lcsb("Initial Catalog") = ""
+                lcsb("User ID") = txtSQLUserID.Text.Trim
+                lcsb("Password") = txtSQLUserPwd.Text.Trim
+                .ConnectionString = lcsb.ConnectionString
             End If
 
             .Open()
@@ -324,7 +330,7 @@ Partial Public Class frmReports
                 ' missing value.
                 cmdTmp.Parameters.AddWithValue("@DBName", If(ls_DataBaseName, ""))
                 cmdTmp.Parameters.AddWithValue("@DBPwd", If(ls_EncDBPwd, ""))
-                cmdTmp.Parameters.AddWithValue("@DBSQLServerName", " " & ls_ServerName)
+                cmdTmp.Parameters.AddWithValue("@DBSQLServerName", If(ls_ServerName, ""))
                 cmdTmp.Parameters.AddWithValue("@DBSQLUserID", If(ls_SQLUserID, ""))
                 cmdTmp.Parameters.AddWithValue("@QueryName", cmbQueryName.Text)
                 If cn_DataBase.State = ConnectionState.Closed Then cn_DataBase.Open()
@@ -365,6 +371,7 @@ Partial Public Class frmReports
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, "BillQuick Agent 2008")
+            If cn_DataBase IsNot Nothing AndAlso cn_DataBase.State = ConnectionState.Open Then cn_DataBase.Close()
             Call fp_Close()
 
         End Try
@@ -432,13 +439,14 @@ Partial Public Class frmReports
             chkUseWinAuth.Checked = False
 
             If cn_DataBase.State = ConnectionState.Open Then cn_DataBase.Close()
+            ' Inside the Try, so this Update runs only when the block above succeeded.
+            OleDbDataAdapter1.Update(dSet, "Qry")
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, "BillQuick Agent 2008")
+            If cn_DataBase IsNot Nothing AndAlso cn_DataBase.State = ConnectionState.Open Then cn_DataBase.Close()
             Call fp_Close()
 
         End Try
-        ' Outside the Try, so this Update runs even when the block above failed.
-        OleDbDataAdapter1.Update(dSet, "Qry")
     End Sub
     ''' <summary>
     ''' Connects with an empty Initial Catalog, so only the server name and credentials are tested.
@@ -453,7 +461,13 @@ Partial Public Class frmReports
                 'New code for enabling the WinDows authentication security
                 .ConnectionString = "Provider=SQLOLEDB;Data Source=" & (txtDBSQLServerName.Text) & ";Initial Catalog=;Integrated Security = SSPI;"
             Else
-                .ConnectionString = "Provider=SQLOLEDB;Data Source=" & (txtDBSQLServerName.Text.Trim) & ";Initial Catalog=;User ID=" & (txtSQLUserID.Text.Trim) & ";Password=" & (txtSQLUserPwd.Text.Trim) & ";"
+                Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
+                lcsb("Provider") = "SQLOLEDB"
+                lcsb("Data Source") = txtDBSQLServerName.Text.Trim
+                lcsb("Initial Catalog") = ""
+                lcsb("User ID") = txtSQLUserID.Text.Trim
+                lcsb("Password") = txtSQLUserPwd.Text.Trim
+                .ConnectionString = lcsb.ConnectionString
             End If
             .Open()
         End With

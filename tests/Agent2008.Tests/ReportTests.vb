@@ -252,7 +252,7 @@ Public Class ReportTests
                f.cmdApplySQLDB.PerformClick()
                fp_Choose(f.cmbQueryName, "Elsewhere")
                fp_Click(f, "kPreview")
-               Assert.Contains("Table Employee: Provider=SQLOLEDB;Data Source= srv1;Initial Catalog=Books;", fp_Previews().Last())
+               Assert.Contains("Table Employee: Provider=SQLOLEDB;Data Source=srv1;Initial Catalog=Books;", fp_Previews().Last())
                Assert.Equal("", TakeMessages())
            End Sub)
         lo_Report = fp_Row("SELECT DBName, IsBQDB, DBSQLServerName, DBSQLUserID FROM Report")
