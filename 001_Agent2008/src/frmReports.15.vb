@@ -189,9 +189,11 @@ Partial Public Class frmReports
 
         ' The SQL-DMO login above only checks reachability and version. The listing itself uses
         ' the user ID and password typed in the text boxes.
+        SQLServer.Close()
+        SQLServer = Nothing
         cnOLe = New OleDb.OleDbConnection
         'Make connection with Sql Server
-        On Error Resume Next
+        On Error GoTo ErrHandler
 
 
         With cnOLe
@@ -200,10 +202,17 @@ Partial Public Class frmReports
                 ' connection.
                 .ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtDBSQLServerName.Text.Trim & ";Initial Catalog=" & ";Integrated Security = SSPI;"
             Else
-                .ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtDBSQLServerName.Text.Trim & ";Initial Catalog=" & ";User ID=" & txtSQLUserID.Text.Trim & ";Password=" & txtSQLUserPwd.Text.Trim & ";"
+                Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
+                lcsb("Provider") = "SQLOLEDB"
+                lcsb("Data Source") = txtDBSQLServerName.Text.Trim
+                lcsb("Initial Catalog") = ""
+                lcsb("User ID") = txtSQLUserID.Text.Trim
+                lcsb("Password") = txtSQLUserPwd.Text.Trim
+                .ConnectionString = lcsb.ConnectionString
             End If
             .Open()
         End With
+        On Error Resume Next
 
         ldbCatalogClass = cnOLe
 
@@ -239,6 +248,8 @@ Partial Public Class frmReports
         cnOLe = Nothing
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Exit Sub
+ErrHandler:
+        System.Windows.Forms.Cursor.Current = Cursors.Default
 
         If Err.Number = -2147165949 Then
             MessageBox.Show("You must upgrade your SQL Enterprise Manager and SQL-DMO (SQLOLE)." & vbNewLine & " to SQL Server 2000 (SQLDMO) to connect to this server.", "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -262,6 +273,8 @@ Partial Public Class frmReports
         Else
             If Err.Number = 0 Then
                 Exit Sub
+            ElseIf Err.Number <> -2147165949 And Err.Number <> -2147221504 And Err.Number <> -2147203048 Then
+                MessageBox.Show(Err.Description, "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
         End If
     End Sub
