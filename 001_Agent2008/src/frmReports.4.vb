@@ -261,7 +261,7 @@ Partial Public Class frmReports
             lArrayFields(5) = "Transaction Date"
             lArrayFields(6) = "Invoice Date"
 
-            ' An upper bound of 50 gives 51 slots. Index 50 is not assigned below.
+            ' An upper bound of 50 gives 51 slots. Every index from 0 to 50 is assigned below.
             ReDim Preserve lArrayFields2(50)
 
             lArrayFields2(0) = gs_ActivityCode_CusLabels(0) & " ID"
@@ -305,27 +305,27 @@ Partial Public Class frmReports
             lArrayFields2(30) = gs_Project_CusLabels(0) & " " & gs_Client_CusLabels(0) & " ID"
             lArrayFields2(31) = gs_Project_CusLabels(0) & " Contract Type"
             lArrayFields2(32) = gs_Project_CusLabels(0) & " Fee Schedule"
-            lArrayFields2(32) = gs_Project_CusLabels(0) & " Manager"
-            lArrayFields2(33) = gs_Project_CusLabels(0) & " Status"
-            lArrayFields2(34) = gs_Project_CusLabels(0) & " Group"
+            lArrayFields2(33) = gs_Project_CusLabels(0) & " Manager"
+            lArrayFields2(34) = gs_Project_CusLabels(0) & " Status"
+            lArrayFields2(35) = gs_Project_CusLabels(0) & " Group"
 
-            lArrayFields2(35) = gs_TimeEntry_CusLabels(0) & " " & gs_ActivityCode_CusLabels(0) & " ID"
-            lArrayFields2(36) = gs_TimeEntry_CusLabels(0) & " Bill"
-            lArrayFields2(37) = gs_TimeEntry_CusLabels(0) & " Bill Status"
-            lArrayFields2(38) = gs_TimeEntry_CusLabels(0) & " " & gs_Employee_CusLabels(0) & " ID"
-            lArrayFields2(39) = gs_TimeEntry_CusLabels(0) & " Extra Work"
-            lArrayFields2(40) = gs_TimeEntry_CusLabels(0) & " Flag 1"
-            lArrayFields2(41) = gs_TimeEntry_CusLabels(0) & " Flag 2"
-            lArrayFields2(42) = gs_TimeEntry_CusLabels(0) & " Flag 3"
-            lArrayFields2(43) = gs_TimeEntry_CusLabels(0) & " OT"
-            lArrayFields2(44) = gs_TimeEntry_CusLabels(0) & " " & gs_Project_CusLabels(0) & " ID"
-            lArrayFields2(45) = gs_TimeEntry_CusLabels(0) & " Posted"
+            lArrayFields2(36) = gs_TimeEntry_CusLabels(0) & " " & gs_ActivityCode_CusLabels(0) & " ID"
+            lArrayFields2(37) = gs_TimeEntry_CusLabels(0) & " Bill"
+            lArrayFields2(38) = gs_TimeEntry_CusLabels(0) & " Bill Status"
+            lArrayFields2(39) = gs_TimeEntry_CusLabels(0) & " " & gs_Employee_CusLabels(0) & " ID"
+            lArrayFields2(40) = gs_TimeEntry_CusLabels(0) & " Extra Work"
+            lArrayFields2(41) = gs_TimeEntry_CusLabels(0) & " Flag 1"
+            lArrayFields2(42) = gs_TimeEntry_CusLabels(0) & " Flag 2"
+            lArrayFields2(43) = gs_TimeEntry_CusLabels(0) & " Flag 3"
+            lArrayFields2(44) = gs_TimeEntry_CusLabels(0) & " OT"
+            lArrayFields2(45) = gs_TimeEntry_CusLabels(0) & " " & gs_Project_CusLabels(0) & " ID"
+            lArrayFields2(46) = gs_TimeEntry_CusLabels(0) & " Posted"
 
-            lArrayFields2(46) = "Transaction Inv Num"
-            lArrayFields2(47) = "Transaction Pay ID"
-            lArrayFields2(48) = "Transaction " & gs_Project_CusLabels(0) & " ID"
+            lArrayFields2(47) = "Transaction Inv Num"
+            lArrayFields2(48) = "Transaction Pay ID"
+            lArrayFields2(49) = "Transaction " & gs_Project_CusLabels(0) & " ID"
 
-            lArrayFields2(49) = "Parent " & gs_Project_CusLabels(0) & " ID"
+            lArrayFields2(50) = "Parent " & gs_Project_CusLabels(0) & " ID"
 
             ' The first two boxes list date fields and the other four list ID and status fields.
             ' Boxes in each group share one array instance, so changing an element affects every
