@@ -45,7 +45,10 @@ Partial Public Class frmReports
             End If
         End If
 
-        If ls_ReportFile = "" Then GoTo EarlyExit
+        If ls_ReportFile = "" Then
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
 
         ' fs_QueryReportPath is joined with no separator, so it has to end with a backslash.
         ls_ReportPath = fs_QueryReportPath & ls_ReportFile
@@ -372,6 +375,7 @@ EarlyExit:
             lmsg = lmsg & ls_fmt & ". Please ask your system administrator to contact technical support immediately."
         End If
         MessageBox.Show(lmsg, "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If ll_Job <> 0 Then PEClosePrintJob(ll_Job)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
     End Sub
