@@ -45,7 +45,7 @@ Partial Public Class frmReports
                     ' Checked converts to Short as -1 for True and 0 for False, so -1 in the
                     ' Select Case below means AND and 0 means OR.
                     AndOr = opt1a.Checked
-                    GoTo FilterDates
+                    If fs_Tab <> "" And FromDate <> "" And ToDate <> "" Then GoTo FilterDates
                 Case 2
                     'Filter 2
                     fs_Tab = Trim(cmbField2.Text) & ""
@@ -205,6 +205,7 @@ FilterDataCombo:
                     LookFor = -1
                     fs_Filter1 = "{ExpenseLog.ELFlag2}"
                 Case mdlGCustomLabels.gs_ExpenseLog_CusLabels(0) & " Flag 3"
+                    LookFor = -1
                     fs_Filter1 = "{ExpenseLog.ELFlag3}"
                 Case mdlGCustomLabels.gs_ExpenseLog_CusLabels(0) & " Posted"
                     LookFor = -1
