@@ -81,6 +81,10 @@ Partial Public Class frmReports
 				' Apostrophes in the report name are doubled so the Select filter expression stays
 				' valid.
 				daView = GenDeclerations.dSet.Tables("Qry").Select("QueryName='" & Replace(ls_QueryName, "'", "''") & "'")
+				If daView.Length = 0 Then
+					MessageBox.Show("Select a Memorised Report from the list prior to saving the current report settings!", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+					Exit Sub
+				End If
 				lv_QueryID = daView(0)("QueryID")
 				
 				If daView.Length > 0 Then
@@ -316,12 +320,14 @@ Partial Public Class frmReports
 						End If
 					Else 'if repeat saved is unchecked then delete from autorunsettings
 						' This delete runs straight against the database through ConAG. The
-						' matching row in the in-memory Autorunstng table is not removed here.
+						' matching row in the in-memory Autorunstng table is then removed locally.
 						strSQL = "DELETE FROM AutoRunSettings "
 						strSQL = strSQL & "WHERE QueryID = " & lv_QueryID.ToString & ""
 						OleCmd = New OleDbCommand(strSQL, GenDeclerations.ConAG)
 						RowCount = OleCmd.ExecuteNonQuery()
 						OleCmd.Dispose()
+						aRows(0).Delete()
+						aRows(0).AcceptChanges()
 					End If
 				Else 'when no recoed in autorunsettings
 					' A missing schedule row is created from the form whether or not the

@@ -214,6 +214,12 @@ Public Class ReportTests
                f.cmbFreq.Text = "Monthly" : f.txtEmailbody.Text = "Hours attached."
                fp_Click(f, "kSave")
                Assert.Equal("BillQuick Agent 2008: Report scheduling settings for Hours.rpt were saved successfully.", TakeMessages())
+               ' Unscheduled and scheduled again in the same session, the report keeps a schedule.
+               f.chkQueryAutomate.Checked = False : f.cmbFreq.Text = ""
+               fp_Click(f, "kSave")
+               f.chkQueryAutomate.Checked = True : f.cmbFreq.Text = "Monthly"
+               fp_Click(f, "kSave")
+               TakeMessages()
                fp_New(f, "Copy of hours", "kSaveAs")
                Answers.Enqueue(DialogResult.Yes)
                fp_Click(f, "kDelete")
