@@ -171,7 +171,7 @@ Module regDeclarations
         If i > 0 Then
             db = Left(db, i - 1)
         End If
-        strKey = "\SOFTWARE\BRINOMEX\BillQuick"
+        strKey = "SOFTWARE\BRINOMEX\BillQuick"
         lResult = RegCreateKeyEx(HKEY_CURRENT_USER, strKey, 0, "", 0, KEY_ALL_ACCESS, 0, lKeyHandle, lValueType)
         strVal = "Database"
         lValue = db
