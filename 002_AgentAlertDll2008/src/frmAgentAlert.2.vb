@@ -339,7 +339,10 @@ Partial Public Class frmAgentAlert
 				End If
 			End If
 
-			If ValidateData() = False Then Exit Sub
+			If ValidateData() = False Then
+				bCancel = True
+				Exit Sub
+			End If
 
 			AlertCrcyMgr.EndCurrentEdit()
 
@@ -365,8 +368,9 @@ Partial Public Class frmAgentAlert
 
 		Catch ex
 			' Any failure discards every pending change in the table, not only the current row,
-			' and no message is shown.
+			' and the error is shown.
 			dsAlertDetail.Tables("AlertDetails").RejectChanges()
+			MessageBox.Show("An Error Occurred in  cmdSave_Click  : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 		Finally
 			' Finally also runs on the Exit Sub paths above, so bCancel alone decides whether the
 			' form goes back to browse mode with the grid and toolbar enabled.
@@ -487,6 +491,8 @@ Partial Public Class frmAgentAlert
                 End If
 			End If
 		Catch ex
+			dsAlertDetail.Tables("AlertDetails").RejectChanges()
+			MessageBox.Show("An Error Occurred in  cmdDelete_Click  : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
 			' Grid painting resumes even when the delete fails.
 			gdViewAlerts.EndUpdate()
