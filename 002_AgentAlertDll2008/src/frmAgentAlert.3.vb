@@ -65,14 +65,12 @@ Partial Public Class frmAgentAlert
         (cmbFilterFrom3.Text = "" Or cmbFilterTo3.Text = "") Then
             MessageBox.Show("Please select a value range for the Filter selected.", _
             "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            cmdCancel_Click()
             Return False
         End If
         If chkFilter4.CheckState = CheckState.Checked And _
         (cmbFilterFrom4.Text = "" Or cmbFilterTo4.Text = "") Then
             MessageBox.Show("Please select a value range for the Filter selected.", _
             "BillQuick Agent", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            cmdCancel_Click()
             Return False
         End If
         Return True
@@ -173,6 +171,7 @@ Partial Public Class frmAgentAlert
         Dim RelDate As Date
         Dim dr As DataRow
         Dim ds As DataSet
+        Dim trAlertBaseTable As OleDb.OleDbTransaction = Nothing
 
         Try
 
@@ -200,9 +199,14 @@ Partial Public Class frmAgentAlert
 
                     daAlertBaseTable.Fill(ds, "AlertBaseTable")
 
-                    ' The existing rows are deleted and committed first, so the bundled rows
-                    ' replace the whole table instead of merging with it. OleDbCommandBuilder
-                    ' builds the delete and insert commands from the SELECT.
+                    trAlertBaseTable = cnAGGlobal.BeginTransaction()
+                    daAlertBaseTable.SelectCommand.Transaction = trAlertBaseTable
+                    cbAlertBaseTable.GetDeleteCommand().Transaction = trAlertBaseTable
+                    cbAlertBaseTable.GetInsertCommand().Transaction = trAlertBaseTable
+
+                    ' The existing rows are deleted first, so the bundled rows replace the whole
+                    ' table instead of merging with it; both steps are committed together.
+                    ' OleDbCommandBuilder builds the delete and insert commands from the SELECT.
                     For Each dr In ds.Tables("AlertBaseTable").Rows
                         dr.Delete()
                     Next
@@ -213,6 +217,8 @@ Partial Public Class frmAgentAlert
                         ds.Tables("AlertBaseTable").ImportRow(dr)
                     Next
                     daAlertBaseTable.Update(ds, "AlertBaseTable")
+                    trAlertBaseTable.Commit()
+                    trAlertBaseTable = Nothing
                 End If
 
                 ' Today's date is stored, not the file's date. For example, a file generated
@@ -225,6 +231,12 @@ Partial Public Class frmAgentAlert
 
 
         Catch ex As Exception
+            If trAlertBaseTable IsNot Nothing Then
+                Try
+                    trAlertBaseTable.Rollback()
+                Catch
+                End Try
+            End If
         End Try
 
     End Sub
@@ -326,11 +338,11 @@ Partial Public Class frmAgentAlert
 
             Case Else
                 'allow numbers and the decimal separator only
-                If Not (IsNumeric(Chr(intKey)) Or intKey = Keys.Delete) And CultureInfo.CurrentCulture.Name <> "fi-FI" Then
+                If Not (IsNumeric(Chr(intKey)) Or intKey = Keys.Delete) And CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator <> "," Then
                     intKey = 0
                     Beep()
 
-                ElseIf Not (IsNumeric(Chr(intKey)) Or intKey = 44) And CultureInfo.CurrentCulture.Name = "fi-FI" Then
+                ElseIf Not (IsNumeric(Chr(intKey)) Or intKey = 44) And CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator = "," Then
                     intKey = 0
                     Beep()
 

@@ -1,4 +1,4 @@
-' Stand-in for System.Data.OleDb.OleDbConnection (Jet and SQLOLEDB providers), served by SQLite files.
+' Stand-in for System.Data.OleDb.OleDbConnection (Jet and SQLOLEDB providers) and OleDbTransaction, served by SQLite files.
 Imports System.Data.Common
 Imports System.IO
 Imports Mono.Data.Sqlite
@@ -158,7 +158,8 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction
-            Throw New NotSupportedException()
+            If _state = ConnectionState.Closed Then Throw New InvalidOperationException("Invalid operation. The connection is closed.")
+            Return New OleDbTransaction(Me, Inner.BeginTransaction())
         End Function
 
         Protected Overrides Function CreateDbCommand() As DbCommand
@@ -210,6 +211,40 @@ Namespace Global.System.Data.OleDb
             End If
             Return dt
         End Function
+
+    End Class
+
+    ' A SQLite transaction covers every command on its connection, so the commands need not carry it.
+    Public NotInheritable Class OleDbTransaction
+        Inherits DbTransaction
+
+        Private ReadOnly _connection As OleDbConnection
+        Private ReadOnly _inner As SqliteTransaction
+
+        Friend Sub New(ByVal connection As OleDbConnection, ByVal inner As SqliteTransaction)
+            _connection = connection
+            _inner = inner
+        End Sub
+
+        Protected Overrides ReadOnly Property DbConnection() As DbConnection
+            Get
+                Return _connection
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsolationLevel() As IsolationLevel
+            Get
+                Return _inner.IsolationLevel
+            End Get
+        End Property
+
+        Public Overrides Sub Commit()
+            _inner.Commit()
+        End Sub
+
+        Public Overrides Sub Rollback()
+            _inner.Rollback()
+        End Sub
 
     End Class
 
