@@ -318,8 +318,8 @@ FoundRow:
                 gridName.DisplayLayout.RowScrollRegions(0).ScrollRowIntoView(gRow)
                 gridName.Select()
                 gridName.ActiveRow = gRow
-                gridName.Rows(gridName.Rows.IndexOf(gRow)).Selected = True
                 gridName.Rows(0).Selected = False
+                gridName.Rows(gridName.Rows.IndexOf(gRow)).Selected = True
                 Exit Function
             ElseIf pSQL <> "" Then
 
@@ -371,6 +371,7 @@ FoundRow:
             pSQL = "SELECT ParamValue FROM BQSTable WHERE ParamName = ?"
 
             dbcom = New System.Data.OleDb.OleDbCommand(pSQL, cnGlobal)
+            pSQL = ""
             dbcom.Parameters.AddWithValue("@ParamName", ParamName)
             pSQL = dbcom.ExecuteScalar & ""
             dbcom.Dispose()

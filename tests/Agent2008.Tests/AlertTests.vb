@@ -37,6 +37,10 @@ Public Class AlertTests
                       Answers.Enqueue(DialogResult.Yes)
                       ClickTool(lo_Alert, "kDelete")
                       Assert.Equal("BillQuick Agent: Are you sure you want to delete the selected Alert?", TakeMessages())
+                      ' The first row, when found, stays selected for the next action.
+                      TypeTool(lo_Alert.UTBManagerAgentAlert, "kSearch", "aged")
+                      ClickTool(lo_Alert, "kGo")
+                      Assert.True(lo_Alert.gdViewAlerts.Rows(0).Selected)
                       ClickTool(lo_Alert, "kClose")
                   End Sub)
         Ui(Sub() ClickTool(Main, "kAlerts"))
