@@ -619,18 +619,16 @@ ShowPrintError:
                                     basicAuthenticationInfo.Password = DoDecrypt(SMTPHost)
                                 End If
 
-                                SMTPClientClass.Credentials.GetCredential(SMTPServerName, CInt(SMTPPort), "NTLM")
+                                If basicAuthenticationInfo.UserName <> "" Then SMTPClientClass.Credentials = basicAuthenticationInfo
                         End Select
                     End If
                 End If
             End If
 
 
-            ' UseSSL is read whether or not Authenticate is set. CBool of an empty string raises
-            ' InvalidCastException, which the outer Catch reports instead of sending, so a UseSSL
-            ' value must be stored.
+            ' UseSSL is read whether or not Authenticate is set. No stored value means no SSL.
             Smtpuser = regDeclarations.gf_GetRegSetting("AG90", "frmEmailSettings", "UseSSL", "")
-            SMTPClientClass.EnableSsl = CBool(Smtpuser)   'SSL=true;
+            SMTPClientClass.EnableSsl = (Smtpuser <> "" AndAlso CBool(Smtpuser))   'SSL=true;
             Try
                 ' Only send failures get this generic message. Failures while building the message
                 ' or reading settings go to gp_ExceptionHandler.
@@ -641,6 +639,7 @@ ShowPrintError:
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, "Error in Report Emailing!")
         Finally
+            SMTPClientClass.Dispose()
 
             Try
                 ' The Attachment holds the file open, so it must be disposed before Kill can

@@ -278,6 +278,7 @@ CheckSinglePageFilter2:
                     l_nIsBoolean = True
                     l_strSQL = "{ExpenseLog.ELFlag2}"
                 Case gs_ExpenseLog_CusLabels(0) & " Flag 3"
+                    l_nIsBoolean = True
                     l_strSQL = "{ExpenseLog.ELFlag3}"
                 Case gs_ExpenseLog_CusLabels(0) & " Posted"
                     l_nIsBoolean = True

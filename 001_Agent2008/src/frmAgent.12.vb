@@ -451,15 +451,16 @@ Partial Public Class frmAgent
     End Sub
     ''' <summary>
     ''' Besides digits and backspace (8), only one decimal separator is allowed. It is "." (46)
-    ''' normally and "," (44) under fi-FI, matching the separator Double.Parse expects there.
+    ''' normally and "," (44) where the culture's decimal separator is a comma, matching the
+    ''' separator Double.Parse expects there.
     ''' </summary>
     Private Sub txtDailyGrace_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDailyGrace.KeyPress, txtTueHrs.KeyPress, txtMonHrs.KeyPress, txtSatHrs.KeyPress, txtFriHrs.KeyPress, txtThuHrs.KeyPress, txtWedHrs.KeyPress, txtSunHrs.KeyPress
         Dim keyascii As Short = Asc(e.KeyChar)
         If keyascii = 8 Then GoTo EventExitSub
-        If (Not (IsNumeric(Chr(keyascii)) Or keyascii = 46)) And System.Globalization.CultureInfo.CurrentCulture.Name <> "fi-FI" Then
+        If (Not (IsNumeric(Chr(keyascii)) Or keyascii = 46)) And System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator <> "," Then
             keyascii = 0
             Beep()
-        ElseIf (Not (IsNumeric(Chr(keyascii)) Or keyascii = 44)) And System.Globalization.CultureInfo.CurrentCulture.Name = "fi-FI" Then
+        ElseIf (Not (IsNumeric(Chr(keyascii)) Or keyascii = 44)) And System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator = "," Then
             keyascii = 0
             Beep()
         End If

@@ -100,8 +100,8 @@ Partial Public Class frmReports
             FrameSelectACCDB.Enabled = True
             FrameSelectSQLDB.Enabled = False
         End If
-        ' Under Option Strict Off the registry value is converted implicitly to a CheckState.
-        chkUseWinAuth.CheckState = gf_GetfromReg("Software\BRINOMEX\AG90", "UseWinAuth")
+        ' A missing registry value reads as 0, unchecked.
+        chkUseWinAuth.CheckState = CType(CInt(Val(gf_GetfromReg("Software\BRINOMEX\AG90", "UseWinAuth"))), CheckState)
 
         ' Usage tracking starts here and ends in FormClosed under the same form name. Both steps
         ' are skipped when the tracker object is Nothing.

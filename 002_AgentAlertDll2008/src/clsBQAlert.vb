@@ -582,17 +582,19 @@ Public Class clsBQAlert
                                 If SMTPServer <> "" Then
                                     mycred.Password = DoDecrypt(SMTPServer)
                                 End If
-                                client.Credentials.GetCredential(SMTPHostName, CInt(SMTPPort), "NTLM")
+                                If mycred.UserName <> "" Then client.Credentials = mycred
 
                             End If
                         End If
                     End If
                 End If
                 SMTPServer = gf_GetRegSetting("AG90", "frmEmailSettings", "UseSSL", "")
-                ' An empty or non-boolean UseSSL makes CBool throw, which ends in the error box
-                ' with nothing sent.
-                client.EnableSsl = CBool(SMTPServer)
+                ' An empty UseSSL means no SSL; a non-boolean one makes CBool throw, which ends in the
+                ' error box with nothing sent.
+                client.EnableSsl = (SMTPServer <> "" AndAlso CBool(SMTPServer))
                 client.Send(mail)
+                mail.Dispose()
+                client.Dispose()
             ElseIf pUseForEmail = "MAPI" Then
                 ' Uses the MAPI ActiveX controls, which need CreateControl before their properties
                 ' and methods work. NewSession False uses an existing MAPI session, and LogonUI

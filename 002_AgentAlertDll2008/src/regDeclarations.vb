@@ -175,7 +175,7 @@ Module regDeclarations
             db = Left(db, p - 1)
         End If
 
-        Ret = RegCreateKeyEx(HKEY_CURRENT_USER, "\SOFTWARE\BRINOMEX\BillQuick", 0, "", 0, KEY_ALL_ACCESS, 0, keyHandle, myDisp)
+        Ret = RegCreateKeyEx(HKEY_CURRENT_USER, "SOFTWARE\BRINOMEX\BillQuick", 0, "", 0, KEY_ALL_ACCESS, 0, keyHandle, myDisp)
         ' The extra byte counts the terminating null, so an 8-character path is written with
         ' cbData 9.
         Ret = RegSetValueEx(keyHandle, "Database", 0, REG_SZ, db, Len(db) + 1)
