@@ -51,7 +51,7 @@ Module Repdeclarations
         Dim prFileName, prComputerName, prPrinterName As String
         Dim printID As Integer
         Dim ReportNumber, sectionCode, NumOfReports As Short
-        Dim crute As Short
+        Dim li_SubJob As Short
         Dim tmpSelectionFormula As String
         Dim tmpPrinterString, tmpPortString As String
         Dim SectionB As String
@@ -311,10 +311,10 @@ Module Repdeclarations
                 sectionCode = PEGetSectionCode(newPrintJob, nsubs)
                 NumOfReports = PEGetNSubreportsInSection(newPrintJob, sectionCode)
                 If NumOfReports > 0 Then
-                    ' crute serves both as the subreport job handle and as a marker. It is -1
+                    ' li_SubJob serves both as the subreport job handle and as a marker. It is -1
                     ' before a subreport opens and reset to 0 after each section. The error block
-                    ' reads the engine error from crute only when ReportNumber is -1.
-                    crute = -1
+                    ' reads the engine error from li_SubJob only when ReportNumber is -1.
+                    li_SubJob = -1
                     Dim ii As Short
                     For ii = 0 To NumOfReports - 1
                         Dim pPeSubInfo As PESubreportInfo
@@ -329,8 +329,8 @@ Module Repdeclarations
                         End If
 
                         '--- Open SubReport
-                        crute = PEOpenSubreport(newPrintJob, pPeSubInfo.name)
-                        If crute < 1 Then
+                        li_SubJob = PEOpenSubreport(newPrintJob, pPeSubInfo.name)
+                        If li_SubJob < 1 Then
                             Exit For
                         End If
 
@@ -338,15 +338,15 @@ Module Repdeclarations
                         Dim pPEConnectionInfoSub As PETableLocation
                         pPEConnectionInfoSub.StructSize = Len(pPEConnectionInfoSub)
 
-                        For tableNum = 0 To PEGetNTables(crute) - 1
-                            If PEGetNthTableLocation(crute, tableNum, pPEConnectionInfoSub) = 0 Then
+                        For tableNum = 0 To PEGetNTables(li_SubJob) - 1
+                            If PEGetNthTableLocation(li_SubJob, tableNum, pPEConnectionInfoSub) = 0 Then
                                 ' This early exit, like the others in this routine, goes to the
                                 ' error message and PEClosePrintJob at the end.
                                 GoTo ShowPrintError
                             End If
 
                             pPEConnectionInfoSub.ConnectBuffer = ls_ConnectStringForReports
-                            retVal = PESetNthTableLocation(crute, tableNum, pPEConnectionInfoSub)
+                            retVal = PESetNthTableLocation(li_SubJob, tableNum, pPEConnectionInfoSub)
 
                             If retVal <> 1 Then
                                 GoTo ShowPrintError
@@ -357,15 +357,15 @@ Module Repdeclarations
                     Next ii
 
                     '--- No error
-                    crute = 0
+                    li_SubJob = 0
                 End If
             Next nsubs
 
             retcode = 1
             Select Case UCase(Trim(PRorPV))
                 Case "PR"
-                    crute = PEOutputToPrinter(newPrintJob, 1)
-                    If crute <> 1 Then
+                    li_SubJob = PEOutputToPrinter(newPrintJob, 1)
+                    If li_SubJob <> 1 Then
 
                         GoTo ShowPrintError
                     End If
@@ -398,9 +398,9 @@ Module Repdeclarations
                     PrevOptions.canDrillDown = 1
                     retcode = PESetWindowOptions(newPrintJob, PrevOptions)
                     'end preview window
-                    crute = PEOutputToWindow(newPrintJob, ls_ReportFile, 0, 0, fPreview.Width - 5, fPreview.Height - 25, &H10000000, fPreview.Handle.ToInt32)
+                    li_SubJob = PEOutputToWindow(newPrintJob, ls_ReportFile, 0, 0, fPreview.Width - 5, fPreview.Height - 25, &H10000000, fPreview.Handle.ToInt32)
                     ' A result of 0 means the preview window could not be opened.
-                    If crute = 0 Then
+                    If li_SubJob = 0 Then
 
                         GoTo ShowPrintError
                     End If
@@ -448,8 +448,8 @@ ShowPrintError:
             ' A ReportNumber of -1 means a subreport lookup failed, so the error is read from the
             ' subreport job. A report that failed to open leaves ReportNumber at 0 and uses
             ' newPrintJob.
-            errorCode = PEGetErrorCode(crute)
-            retcode = PEGetErrorText(crute, errorStart, ErrorLen)
+            errorCode = PEGetErrorCode(li_SubJob)
+            retcode = PEGetErrorText(li_SubJob, errorStart, ErrorLen)
             TmpStatement = "Error Message from Sub Report" & vbCrLf
         Else
             errorCode = PEGetErrorCode(newPrintJob)
@@ -1005,7 +1005,7 @@ ShowPrintError:
         Dim prFileName, prComputerName, prPrinterName As String
         Dim printID As Integer
         Dim ReportNumber, sectionCode, NumOfReports As Short
-        Dim crute As Short
+        Dim li_SubJob As Short
         Dim tmpSelectionFormula As String
         Dim SectionB As String
         Dim CrErr, Row As Short
@@ -1235,7 +1235,7 @@ ShowPrintError:
                     NumOfReports = PEGetNSubreportsInSection(newPrintJob, sectionCode)
                     If NumOfReports > 0 Then
                         'UPDATE SUBREPORT LINK INFO
-                        crute = -1
+                        li_SubJob = -1
 
                         Dim ii As Short
                         For ii = 0 To NumOfReports - 1
@@ -1250,8 +1250,8 @@ ShowPrintError:
                             End If
 
                             '--- Open SubReport
-                            crute = PEOpenSubreport(newPrintJob, pPeSubInfo.name)
-                            If crute < 1 Then
+                            li_SubJob = PEOpenSubreport(newPrintJob, pPeSubInfo.name)
+                            If li_SubJob < 1 Then
 
                                 Exit For
                             End If
@@ -1260,14 +1260,14 @@ ShowPrintError:
                             Dim pPEConnectionInfoSub As PETableLocation
                             pPEConnectionInfoSub.StructSize = Len(pPEConnectionInfoSub)
 
-                            For tableNum = 0 To PEGetNTables(crute) - 1
-                                If PEGetNthTableLocation(crute, tableNum, pPEConnectionInfoSub) = 0 Then
+                            For tableNum = 0 To PEGetNTables(li_SubJob) - 1
+                                If PEGetNthTableLocation(li_SubJob, tableNum, pPEConnectionInfoSub) = 0 Then
                                     GoTo ShowPrintError
                                 End If
 
                                 pPEConnectionInfoSub.ConnectBuffer = ls_ConnectStringForReports
 
-                                retVal = PESetNthTableLocation(crute, tableNum, pPEConnectionInfoSub)
+                                retVal = PESetNthTableLocation(li_SubJob, tableNum, pPEConnectionInfoSub)
 
                                 If retVal <> 1 Then
 
@@ -1279,7 +1279,7 @@ ShowPrintError:
                         Next ii
 
                         '--- No error
-                        crute = 0
+                        li_SubJob = 0
                     End If
                 Next nsubs
 
@@ -1291,9 +1291,9 @@ ShowPrintError:
                 Select Case UCase(Trim(PRorPV))
                     Case "PR"
                         'Print to the specified printer
-                        crute = PEOutputToPrinter(newPrintJob, 1)
+                        li_SubJob = PEOutputToPrinter(newPrintJob, 1)
 
-                        If crute <> 1 Then
+                        If li_SubJob <> 1 Then
 
                             GoTo ShowPrintError
                         End If
@@ -1324,8 +1324,8 @@ ShowPrintError:
                         'end preview window
 
 
-                        crute = PEOutputToWindow(newPrintJob, ls_ReportFile, 0, 0, frmPreview.Width - 5, frmPreview.Height - 25, &H10000000, frmPreview.Handle.ToInt32)
-                        If crute = 0 Then
+                        li_SubJob = PEOutputToWindow(newPrintJob, ls_ReportFile, 0, 0, frmPreview.Width - 5, frmPreview.Height - 25, &H10000000, frmPreview.Handle.ToInt32)
+                        If li_SubJob = 0 Then
 
                             GoTo ShowPrintError
                         End If
@@ -1376,8 +1376,8 @@ PrintOutTo:
 ShowPrintError:
 
         If ReportNumber = -1 Then
-            errorCode = PEGetErrorCode(crute)
-            retcode = PEGetErrorText(crute, errorStart, ErrorLen)
+            errorCode = PEGetErrorCode(li_SubJob)
+            retcode = PEGetErrorText(li_SubJob, errorStart, ErrorLen)
             TmpStatement = "Error Message from Sub Report" & vbCrLf
         Else
             errorCode = PEGetErrorCode(newPrintJob)

@@ -197,8 +197,8 @@ Partial Public Class frmAgent
                     ' If DateValue cannot read the text, it is split on "/" as month/day/year:
                     ' part 2 is the year, part 0 the month, part 1 the day. A missing part or a
                     ' non-number falls through to the inner Catch.
-                    Dim larll_Dt As String() = gs_LastTmrProcCall.Split("/"c)
-                    Dim ld_Date As Date = CDate(DateSerial(Integer.Parse(larll_Dt(2)), Integer.Parse(larll_Dt(0)), Integer.Parse(larll_Dt(1))).ToShortDateString)
+                    Dim larr_DateParts As String() = gs_LastTmrProcCall.Split("/"c)
+                    Dim ld_Date As Date = CDate(DateSerial(Integer.Parse(larr_DateParts(2)), Integer.Parse(larr_DateParts(0)), Integer.Parse(larr_DateParts(1))).ToShortDateString)
                     gs_LastTmrProcCall = FormatDateTime(ld_Date, DateFormat.ShortDate)
                 Catch ex1 As Exception
                     ' Any unreadable stored value resets to this base date.

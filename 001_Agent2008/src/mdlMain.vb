@@ -235,9 +235,9 @@ Module mdlMain
             ls_ConnectStringForReports = gs_ConnectString
 
             gs_ConnectAgent = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_AgentDir & ";Jet OLEDB:Database Password=" & gs_DBAPpwd
-            Dim yy As Boolean
-            yy = CheckAgentDB(gs_ConnectAgent)
-            If Not yy Then
+            Dim lb_AgentDBOk As Boolean
+            lb_AgentDBOk = CheckAgentDB(gs_ConnectAgent)
+            If Not lb_AgentDBOk Then
                 gp_WritetoReg("software\BRINOMEX\AG90", "AgentDatabase", "")
                 Exit Sub
             End If
@@ -614,7 +614,7 @@ WritePwdFile:
                     gs_ConnectString = ls_ConnectStringForReports
                 End If
             Else
-                Resume nrrh
+                Resume ExitFunction
             End If
 
         End If
@@ -628,7 +628,7 @@ WritePwdFile:
 
                 MessageBox.Show(ls_Msg, "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
-            Resume nrrh
+            Resume ExitFunction
         End If
         If Err().Number = -2147467259 Then
             If Not ForReportOnly Then
@@ -637,7 +637,7 @@ WritePwdFile:
 
                 MessageBox.Show(ls_Msg, "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
-            Resume nrrh
+            Resume ExitFunction
         End If
         If Err().Number = -2147217865 Then
             If Not ForReportOnly Then
@@ -648,7 +648,7 @@ WritePwdFile:
 
                 MessageBox.Show(ls_Msg, "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
-            Resume nrrh
+            Resume ExitFunction
         End If
 
         If (Err().Number <> 3356) And (Err().Number <> 3024) Then
@@ -661,10 +661,10 @@ WritePwdFile:
 
                 MessageBox.Show(ls_Msg, "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End If
-            Resume nrrh
+            Resume ExitFunction
         End If
 
-nrrh:
+ExitFunction:
         On Error Resume Next
         If Not dr.IsClosed Then
             dr.Close()
@@ -966,8 +966,8 @@ canceledfromsql:
     Public Function CheckAgentDB(ByVal ls_ConnectAgent As String, Optional ByVal Wizard As Boolean = False) As Boolean
 
         'Check on connection of the database'
-        Dim aker As OleDbCommand
-        aker = New OleDbCommand
+        Dim lo_Cmd As OleDbCommand
+        lo_Cmd = New OleDbCommand
         Try
             If ConAG.State = ConnectionState.Open Then
                 ConAG.Close()
@@ -978,7 +978,7 @@ canceledfromsql:
             End With
 
 
-            With aker
+            With lo_Cmd
                 .Connection = ConAG
                 .CommandType = CommandType.Text
                 .CommandText = "SELECT COUNT(DailyGrace) FROM Agent"
@@ -987,20 +987,20 @@ canceledfromsql:
             End With
             CheckAgentDB = True
         Catch ex As Exception
-            Dim snarf As String
-            snarf = "Application will be terminated!"
+            Dim ls_TerminateNote As String
+            ls_TerminateNote = "Application will be terminated!"
             If Wizard = True Then
-                snarf = ""
+                ls_TerminateNote = ""
 
             End If
 
             If ex.Message = "Could not find file '" & gs_AgentDir & "'." Then
-                MessageBox.Show("BillQuick Agent could not locate '" & gs_AgentDir & "'." & vbCrLf & snarf, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("BillQuick Agent could not locate '" & gs_AgentDir & "'." & vbCrLf & ls_TerminateNote, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 CheckAgentDB = False
                 Return CheckAgentDB
 
             ElseIf InStr(ex.Message, "The Microsoft Jet database engine cannot find the input table or query 'Agent'.") Then
-                MessageBox.Show("Incorrect Database selected!" & vbCrLf & gs_AgentDir & vbCrLf & snarf, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Incorrect Database selected!" & vbCrLf & gs_AgentDir & vbCrLf & ls_TerminateNote, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 CheckAgentDB = False
                 Return CheckAgentDB
             Else
@@ -1014,8 +1014,8 @@ canceledfromsql:
             If ConAG.State = ConnectionState.Open Then
                 ConAG.Close()
             End If
-            aker.Dispose()
-            aker = Nothing
+            lo_Cmd.Dispose()
+            lo_Cmd = Nothing
 
 
         End Try
@@ -1473,11 +1473,11 @@ FunctionReturn:
                         If File.Exists(gs_AutoUpdateFolder & "\AgentUpdate.exe") Then
                             Dim ls_FileSource As String
                             Dim ls_FileDest As String
-                            Dim dah As Int64
+                            Dim ll_Copied As Int64
                             ls_FileSource = gs_AutoUpdateFolder & "\AgentUpdate.exe"
                             ls_FileDest = AppPath & "\AgentUpdate.exe"
-                            dah = CopyFile(ls_FileSource, ls_FileDest, 0)
-                            If dah Then
+                            ll_Copied = CopyFile(ls_FileSource, ls_FileDest, 0)
+                            If ll_Copied Then
                                 gf_SaveRegSetting("AG90", "GENERAL", "RunUpdate", "1")
                             End If
                         End If
