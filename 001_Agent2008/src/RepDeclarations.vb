@@ -425,15 +425,6 @@ Module Repdeclarations
                     retcode = PEStartPrintJob(newPrintJob, -1)
                     If retcode = 1 Then
                         PEClosePrintJob(newPrintJob)
-                        On Error Resume Next 'If the Error Msg for PDF not found
-                        Dim tmpEmailFile As Short = ls_ReportFile.LastIndexOf("\")
-                        Dim rutStringReport As String = ls_ReportFile.Substring(tmpEmailFile + 1)
-                        If rutStringReport.Substring((rutStringReport.Length - 4), 4).ToLower = ".rpt" Then
-                            rutStringReport = rutStringReport.Replace(".rpt", "")
-                            rutStringReport = rutStringReport.Replace(".rpc", "")
-                            rutStringReport = rutStringReport.Replace(".rpl", "")
-                            rutStringReport = rutStringReport.Replace("(SQL)", "")
-                        End If
                         Exit Sub
                     End If
                 End If
@@ -519,10 +510,8 @@ ShowPrintError:
         ' sub is called.
         Dim AttachData As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(AttachFile)
         Dim SMTPHost As String
-        Dim SMTPServerName As String
         Dim Smtpuser As String
         Dim SMTPPassword As String
-        Dim SMTPPort As String
         Dim EmailFrom As String
         Try
             EmailFrom = regDeclarations.gf_GetRegSetting("AG90", "frmEmailSettings", "EmailFrom", "")
@@ -550,7 +539,6 @@ ShowPrintError:
             ' configuration, if any.
             If SMTPHost.Trim <> "" Then
                 SMTPClientClass.Host = SMTPHost
-                SMTPServerName = SMTPHost
             End If
 
             SMTPClientClass.UseDefaultCredentials = False ' This must be changed or it will fail to login and send email
@@ -568,7 +556,6 @@ ShowPrintError:
                         ' A port that is not numeric makes CInt throw, which is caught by the
                         ' outer Catch.
                         SMTPClientClass.Port = CInt(SMTPHost)
-                        SMTPPort = SMTPHost
                     End If
 
                     SMTPHost = regDeclarations.gf_GetRegSetting("AG90", "frmEmailSettings", "DeliveryMethod", "")

@@ -23,7 +23,6 @@ Partial Public Class frmAgent
         Dim ls_EachFilter As String
         Dim ls_PwdNew As String
         Dim ls_WhereClause As String
-        Dim l_hJob As Object
         Dim li_PrintJob As Short
         Dim ls_RptFileName As String
         Dim ls_ReportName As String

@@ -456,8 +456,6 @@ Public Class frmAgentMsg
         Dim regEmailFrom As String
         Dim stAuthentication As String
         Dim stDeliveryMethod As String
-        Dim ls_activePort As String
-        Dim ls_ActiveServer As String
         Dim nCount As Short
         Dim ai_status As Short
         Dim smtpMail As New SmtpClient
@@ -476,7 +474,6 @@ Public Class frmAgentMsg
             If regSMTPservername.Trim <> "" Then
                 smtpMail.Host = regSMTPservername
 
-                ls_ActiveServer = regSMTPservername
             End If
             ' Only the first recCount slots are sent. The arrays have one more slot than the
             ' selected row count, and any skipped row leaves its slot unused.
@@ -499,7 +496,6 @@ Public Class frmAgentMsg
                         If regSMTPPort <> "" Then
 
                             smtpMail.Port = CInt(regSMTPPort)
-                            ls_activePort = regSMTPPort
                         End If
 
                         stDeliveryMethod = gf_GetRegSetting("AG90", "frmEmailSettings", "DeliveryMethod", "")

@@ -495,7 +495,6 @@ Public Class clsBQAlert
             End If
             ' Compares pUseForEmail directly, not the copied global.
             If pUseForEmail = "SMTP" Then
-                Dim SMTPHostName As String
                 ' The sender on the message is pSMTPFromEmailAddress. The registry EmailFrom value
                 ' below is only checked for being present.
                 If gs_SMTPFromEmailAddress = "" Then
@@ -507,7 +506,6 @@ Public Class clsBQAlert
                 Dim client As New System.Net.Mail.SmtpClient
                 Dim FromEmail As String
                 Dim SMTPServer As String
-                Dim SMTPPort As String
 
                 ' All further SMTP settings come from the per-user registry.
                 FromEmail = gf_GetRegSetting("AG90", "frmEmailSettings", "EmailFrom", "")
@@ -519,7 +517,6 @@ Public Class clsBQAlert
                 SMTPServer = gf_GetRegSetting("AG90", "frmEmailSettings", "SMTPServer", "")
                 If SMTPServer.Trim <> "" Then
                     client.Host = SMTPServer
-                    SMTPHostName = SMTPServer
                 End If
                 ' Port, delivery method and credentials are read only when Authenticate is a true
                 ' value. Otherwise the SmtpClient default port 25 stays in effect. Text that CBool
@@ -538,7 +535,6 @@ Public Class clsBQAlert
                             ' Converted implicitly under Option Strict Off; non-numeric text
                             ' throws and the send is abandoned.
                             client.Port = SMTPServer
-                            SMTPPort = SMTPServer
                         End If
                         SMTPServer = gf_GetRegSetting("AG90", "frmEmailSettings", "DeliveryMethod", "")
                         If SMTPServer <> "" Then
