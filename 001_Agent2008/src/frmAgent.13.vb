@@ -267,7 +267,7 @@ Partial Public Class frmAgent
             End If
             ' A CheckState of 1 is Checked. When unchecked, the Run value is written empty rather
             ' than deleted.
-            If chkStartup.CheckState = 1 Then
+            If chkStartup.CheckState = CheckState.Checked Then
                 gp_WritetoReg_Local("Software\Microsoft\Windows\CurrentVersion\Run", "AG90", AppPath & "\Agent2008")
             Else
                 gp_WritetoReg_Local("Software\Microsoft\Windows\CurrentVersion\Run", "AG90", "")

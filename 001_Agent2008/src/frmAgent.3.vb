@@ -106,7 +106,7 @@ Partial Public Class frmAgent
                 If (gf_CheckValidDB(GenDeclerations.fs_dbdir, False, "")) Then
                     GenDeclerations.gs_DBDir = GenDeclerations.fs_dbdir
                     GenDeclerations.gs_SecurityOn = fp_isSecurityOn()
-                    frmLogin.chkremember.CheckState = 0 'clear security Cache as database has changed
+                    frmLogin.chkremember.CheckState = CheckState.Unchecked 'clear security Cache as database has changed
                     'reset data in registry,if changed
                     gp_WritetoReg("software\BRINOMEX\AG90", "Database", GenDeclerations.gs_DBDir)
                     gp_WritetoReg("Software\BRINOMEX\AG90", "DataProvider", "JET")
@@ -525,10 +525,10 @@ Partial Public Class frmAgent
             End If
 
             ' CheckState 0 is Unchecked, so a day left Indeterminate counts as selected.
-            If chkDaySun.CheckState = 0 And chkDayMon.CheckState = 0 And _
-                     chkDayTue.CheckState = 0 And chkDayWed.CheckState = 0 And _
-                     chkDayThur.CheckState = 0 And chkDayFri.CheckState = 0 And _
-                     chkDaySat.CheckState = 0 Then
+            If chkDaySun.CheckState = CheckState.Unchecked And chkDayMon.CheckState = CheckState.Unchecked And _
+                     chkDayTue.CheckState = CheckState.Unchecked And chkDayWed.CheckState = CheckState.Unchecked And _
+                     chkDayThur.CheckState = CheckState.Unchecked And chkDayFri.CheckState = CheckState.Unchecked And _
+                     chkDaySat.CheckState = CheckState.Unchecked Then
                 MessageBox.Show("Please select days for Time Card Check!", "Check Data", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 chkDaySun.Focus()
                 ff_CheckData = False
@@ -628,14 +628,14 @@ Partial Public Class frmAgent
                         ' check boxes as they were.
                         Select Case UCase(dtrReader("Frequency"))
                             Case "1"
-                                chkDaily.Checked = 1
-                                chkWeekly.Checked = 0
+                                chkDaily.Checked = True
+                                chkWeekly.Checked = False
                             Case "2"
-                                chkWeekly.Checked = 1
-                                chkDaily.Checked = 0
+                                chkWeekly.Checked = True
+                                chkDaily.Checked = False
                             Case "3"
-                                chkDaily.Checked = 1
-                                chkWeekly.Checked = 1
+                                chkDaily.Checked = True
+                                chkWeekly.Checked = True
                         End Select
                         ' A null grace shows as "0"; a null HrsOn column below shows as empty.
                         If IsDBNull(dtrReader("DailyGrace")) Then

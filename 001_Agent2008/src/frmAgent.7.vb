@@ -267,7 +267,7 @@ Partial Public Class frmAgent
 	''' </summary>
 	Private Sub chkDays_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkDaySun.CheckStateChanged, chkDayMon.CheckStateChanged, chkDayTue.CheckStateChanged, chkDayWed.CheckStateChanged, chkDayThur.CheckStateChanged, chkDayFri.CheckStateChanged, chkDaySat.CheckStateChanged
 		'UPGRADE_WARNING: Couldn't resolve default property of object eventSender.CheckState. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-		If eventSender.CheckState = 1 Then
+		If eventSender.CheckState = CheckState.Checked Then
 			'UPGRADE_WARNING: Couldn't resolve default property of object eventSender.ForeColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			eventSender.ForeColor = System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0))
 		Else

@@ -311,8 +311,8 @@ Partial Public Class frmReports
             lblReport.Text = fs_ReportWanted
             Call fp_GetFilterList()
             Application.DoEvents()
-            ' 1 is CheckState.Checked, so delivery options load only for automated queries.
-            If chkQueryAutomate.CheckState = 1 Then
+            ' Delivery options load only for automated queries.
+            If chkQueryAutomate.CheckState = CheckState.Checked Then
                 ' The schedule row is matched on the QueryID kept from the query row.
                 dr_CheckQuery = dSet.Tables("Autorunstng").Select("QueryID='" & Replace(ls_TableName, "'", "''") & "'")
                 If dr_CheckQuery Is Nothing Then GoTo ExitRenewing

@@ -246,7 +246,7 @@ Partial Public Class frmReports
                 If aRows.Length > 0 Then
 					' Only a fully checked box (CheckState 1) keeps the schedule. Unchecked or
 					' indeterminate deletes it.
-					If chkQueryAutomate.CheckState = 1 Then 'if repeat saved is checked, save record
+					If chkQueryAutomate.CheckState = CheckState.Checked Then 'if repeat saved is checked, save record
 						aRows(0).BeginEdit()
 
 

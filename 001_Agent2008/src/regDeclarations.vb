@@ -155,8 +155,8 @@ Module regDeclarations
 
     ''' <summary>
     ''' The path is cut at the first Chr(0): "C:\a.mdb" &amp; Chr(0) &amp; "x" becomes "C:\a.mdb".
-    ''' The byte count is Len+1 so the ANSI terminator is included: 8 characters gives 9 bytes. Type
-    ''' 1 is REG_SZ. API results are not checked, so failures are silent.
+    ''' The byte count is Len+1 so the ANSI terminator is included: 8 characters gives 9 bytes.
+    ''' API results are not checked, so failures are silent.
     ''' </summary>
     Public Sub gp_SetDBtoRegistry(ByRef db As String)
         Dim lResult As Integer
@@ -175,7 +175,7 @@ Module regDeclarations
         lResult = RegCreateKeyEx(HKEY_CURRENT_USER, strKey, 0, "", 0, KEY_ALL_ACCESS, 0, lKeyHandle, lValueType)
         strVal = "Database"
         lValue = db
-        lResult = RegSetValueEx(lKeyHandle, strVal, 0, 1, lValue, Len(lValue) + 1)
+        lResult = RegSetValueEx(lKeyHandle, strVal, 0, REG_SZ, lValue, Len(lValue) + 1)
         RegCloseKey(lSubHandle)
         RegCloseKey(lKeyHandle)
         System.Windows.Forms.Application.DoEvents()

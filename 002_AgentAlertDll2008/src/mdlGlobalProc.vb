@@ -662,7 +662,7 @@ FoundRow:
     Public Sub gp_playSound(ByRef sndFile As String)
         Try
             Dim intflag As Short
-            intflag = CShort(regDeclarations.sndPlaySound(sndFile, 1))
+            intflag = CShort(regDeclarations.sndPlaySound(sndFile, regDeclarations.SND_ASYNC))
         Catch ex As System.Exception
             'Catch silently and don't play sound
         End Try
