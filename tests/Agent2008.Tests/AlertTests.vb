@@ -3,7 +3,7 @@ Imports AgentAlertDll2008
 
 <Collection("Main window")>
 Public Class AlertTests
-    ' Job 16: Alerts finds no AlertDB.mdb in the program folder, has it located and moves it there,
+    ' Alerts finds no AlertDB.mdb in the program folder, has it located and moves it there,
     ' hands the program's settings to the library and opens the set-up window, where an alert is
     ' made, saved, searched, run and deleted; the menu, tray and explorer items open it too.
     <Fact>
@@ -63,7 +63,7 @@ Public Class AlertTests
         Assert.Equal(3, li_Opened)
     End Sub
 
-    ' Job 17: Run Alerts makes the next tick run the alerts, not the time-card check: the matching
+    ' Run Alerts makes the next tick run the alerts, not the time-card check: the matching
     ' rows pop up, the e-mail goes out, AlertDetails records the sending; inactive alerts wait.
     <Fact>
     Public Sub RunAlertsSendsThemOnTheNextTick()

@@ -1,6 +1,6 @@
 Imports System.IO
 
-' The main window's jobs (JOBS.md 5, 6, 8-12, 24-30) behind the licence check: the window as
+' The main window's jobs behind the licence check: the window as
 ' frmAgent_Load loads it, past the login, then its own menus, toolbar, tabs, buttons and tray menu.
 ' Exit closes it for good and saves its settings.
 <Collection("Main window")>

@@ -207,7 +207,7 @@ Public Class MonitoringTests
         Ui(Sub() ClickTool(Main, "kTCNotify"))
     End Sub
 
-    ' Job 14: the Notify tool checks every monitored employee's time card now and lists the late ones.
+    ' The Notify tool checks every monitored employee's time card now and lists the late ones.
     <Fact>
     Public Sub NotifyListsMissingAndShortTimeCards()
         Dim ls_Billing As String = OpenMain("notify")
@@ -276,7 +276,7 @@ Public Class MonitoringTests
            End Sub)
     End Sub
 
-    ' Job 13: after the interval the timer checks the time cards, runs the due reports and the
+    ' After the interval the timer checks the time cards, runs the due reports and the
     ' alerts, then counts the next interval down without running them again.
     <Fact>
     Public Sub TheTimerRunsTheCheckReportsAndAlertsOncePerInterval()
@@ -303,7 +303,7 @@ Public Class MonitoringTests
         Assert.Equal("", TakeMessages())
     End Sub
 
-    ' Job 15: the notification window selects, searches and fits its rows, resets the message,
+    ' The notification window selects, searches and fits its rows, resets the message,
     ' and e-mails the selected rows of the tab shown by SMTP with the e-mail settings' keys.
     <Fact>
     Public Sub NotificationWindowSelectsSearchesAndMailsReminders()

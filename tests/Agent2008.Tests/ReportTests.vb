@@ -1,4 +1,4 @@
-' Jobs 18-23: the Reports Scheduler, memorized reports, database options, print and preview,
+' The Reports Scheduler, memorized reports, database options, print and preview,
 ' scheduled auto-run and its marker, begun from the main window past the login.
 Imports System.IO
 Imports System.Reflection
@@ -127,7 +127,7 @@ Public Class ReportTests
         Return Application.OpenForms.OfType(Of Child).Select(Function(c) c.Controls(0).Text).ToList()
     End Function
 
-    ' Job 18: the Reports tool opens the scheduler over a disabled main window: the registry's report
+    ' The Reports tool opens the scheduler over a disabled main window: the registry's report
     ' folder listed flat, the fields the chosen report accepts, value lists from the billing tables,
     ' date presets; Load Reports... lists a folder with subfolders in groups; Close gives the main window back.
     <Fact>
@@ -176,7 +176,7 @@ Public Class ReportTests
         ao_Dialog.BeginInvoke(New MethodInvoker(AddressOf lo_OK.PerformClick))
     End Sub
 
-    ' Job 19: New through frmReportPanel writes the Report and AutoRunSettings rows; Load shows them
+    ' New through frmReportPanel writes the Report and AutoRunSettings rows; Load shows them
     ' again; Save keeps changes (frequency, message body); Save As adds a copy; Delete asks, then removes it.
     <Fact>
     Public Sub MemorizedReportsAreSavedLoadedAndDeleted()
@@ -229,7 +229,7 @@ Public Class ReportTests
         Assert.Equal("Weekly hours", CStr(fp_Row("SELECT group_concat(QueryName) FROM Report")(0)))
     End Sub
 
-    ' Job 20: Apply (Access) and Apply (SQL, with the catalogs the drop-down lists) write the Report
+    ' Apply (Access) and Apply (SQL, with the catalogs the drop-down lists) write the Report
     ' row's database; the report then runs on that database.
     <Fact>
     Public Sub DatabaseOptionsPointTheReportAtAnotherDatabase()
@@ -265,7 +265,7 @@ Public Class ReportTests
         Assert.Equal({"Books", "3", "srv1", "BillQuickSQL"}, lo_Report.ItemArray.Select(Function(x) CStr(x).Trim))
     End Sub
 
-    ' Job 21: Preview renders the report into a Child window with the selection formula from the
+    ' Preview renders the report into a Child window with the selection formula from the
     ' filters, the company and label formulas and the table locations; Print takes the copies from
     ' the print dialog and renders the job for the printer.
     <Fact>
@@ -316,7 +316,7 @@ Public Class ReportTests
            End Sub)
     End Sub
 
-    ' Job 22: the monitoring cycle's auto-run prints, previews and e-mails a due report (PDF over
+    ' The monitoring cycle's auto-run prints, previews and e-mails a due report (PDF over
     ' SMTP to a pickup folder) to its addresses, groups and titles, stamps ProcessOn and
     ' LastTmrProcCall; with MAPI the export goes to the MAPI outbox; a moved Access database is reported.
     <Fact>
@@ -435,7 +435,7 @@ Public Class ReportTests
            End Sub)
     End Sub
 
-    ' Job 23: the link resets LastTmrProcCall so the scheduler runs today's reports again.
+    ' The link resets LastTmrProcCall so the scheduler runs today's reports again.
     <Fact>
     Public Sub TheLinkClearsTheAutoRunMarker()
         Dim f As frmReports = fp_OpenReports()

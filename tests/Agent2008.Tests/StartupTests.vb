@@ -40,7 +40,7 @@ Public Class StartupTests
         End Try
     End Sub
 
-    ' Jobs 1 and 7: the program, started as a process on a known company, logs the remembered
+    ' The program, started as a process on a known company, logs the remembered
     ' SUPERVISOR in with the password security asks for, writes the remembered login back and
     ' logs the user on; the licence check then refuses and its message box holds the process.
     <Fact>
@@ -76,7 +76,7 @@ Public Class StartupTests
         Assert.Contains(">SUPERVISOR<", File.ReadAllText(ls_Values))
     End Sub
 
-    ' Job 2: the wizard from the main window takes another billing file; the program restarts on
+    ' The wizard from the main window takes another billing file; the program restarts on
     ' it (main again, without the wizard even though it is to show at the next start).
     <Fact>
     Public Sub TheWizardChangesTheDatabaseAndTheProgramRestartsOnIt()
@@ -127,7 +127,7 @@ Public Class StartupTests
            End Sub)
     End Sub
 
-    ' Job 3: the wizard's SQL choice: frmOpenSQL connects to the server, lists the databases the
+    ' The wizard's SQL choice: frmOpenSQL connects to the server, lists the databases the
     ' program's login is a user of (not the archive), and the chosen one is validated.
     <Fact>
     Public Sub TheWizardOpensASqlDatabaseTheServerLists()
@@ -180,7 +180,7 @@ Public Class StartupTests
            End Sub)
     End Sub
 
-    ' Job 3: another version or a missing Miscellaneous table is refused with its message, on the
+    ' Another version or a missing Miscellaneous table is refused with its message, on the
     ' Access path (which then asks for another file: cancelled) and on the SQL path.
     <Fact>
     Public Sub AnotherVersionOrAMissingTableIsRefused()
@@ -213,7 +213,7 @@ Public Class StartupTests
            End Sub)
     End Sub
 
-    ' Jobs 4 and 1: a 2007 Agent database is copied in (the Agent.mdb there kept as a backup), its
+    ' A 2007 Agent database is copied in (the Agent.mdb there kept as a backup), its
     ' Agent table rebuilt with the rows carried over (a weekly minimum split over the working days).
     ' main, with no billing database saved, asks for one and keeps the file located, then adds the
     ' 2008 columns to the Agent database's Report table.
@@ -260,7 +260,7 @@ Public Class StartupTests
         Assert.Equal("QueryID,QueryName,DBName,ISBQDB,DBPwd", ls_Columns)
     End Sub
 
-    ' Job 4: "create" makes the Agent database with its tables and main's first Agent row (the
+    ' "create" makes the Agent database with its tables and main's first Agent row (the
     ' billing program's first Agent user, the default rules); "locate" takes only an Agent database.
     <Fact>
     Public Sub TheAgentDatabaseIsCreatedWithItsFirstRowOrLocated()
@@ -288,7 +288,7 @@ Public Class StartupTests
            End Sub)
     End Sub
 
-    ' Job 7: an unknown user and a wrong SUPERVISOR password (security on) are refused; nobody is
+    ' An unknown user and a wrong SUPERVISOR password (security on) are refused; nobody is
     ' logged on and the dialog stays.
     <Fact>
     Public Sub TheLoginRefusesAnUnknownUserAndAWrongPassword()
