@@ -379,13 +379,7 @@ Public Class frmOpenDataBase
             ' every database on the server.
             conDBbackend.ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtServerName.Text.Trim() & ";Initial Catalog=;Integrated Security = SSPI;"
         Else
-            Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
-            lcsb("Provider") = "SQLOLEDB"
-            lcsb("Data Source") = txtServerName.Text.Trim()
-            lcsb("Initial Catalog") = ""
-            lcsb("User ID") = txtSQLUserID.Text.Trim()
-            lcsb("Password") = txtSQLUserPwd.Text.Trim()
-            conDBbackend.ConnectionString = lcsb.ConnectionString
+            conDBbackend.ConnectionString = gf_SQLLoginConnectString(txtServerName.Text.Trim(), txtSQLUserID.Text.Trim(), txtSQLUserPwd.Text.Trim())
         End If
 
         conDBbackend.Open()

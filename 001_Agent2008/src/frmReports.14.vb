@@ -191,13 +191,7 @@ Partial Public Class frmReports
             If chkUseWinAuth.Checked = True Then
                 .ConnectionString = "Provider=SQLOLEDB;Data Source=" & (txtDBSQLServerName.Text.Trim) & ";Initial Catalog=;Integrated Security = SSPI;"
             Else
-                Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
-                lcsb("Provider") = "SQLOLEDB"
-                lcsb("Data Source") = txtDBSQLServerName.Text.Trim
-                lcsb("Initial Catalog") = ""
-                lcsb("User ID") = txtSQLUserID.Text.Trim
-                lcsb("Password") = txtSQLUserPwd.Text.Trim
-                .ConnectionString = lcsb.ConnectionString
+                .ConnectionString = gf_SQLLoginConnectString(txtDBSQLServerName.Text.Trim, txtSQLUserID.Text.Trim, txtSQLUserPwd.Text.Trim)
             End If
 
             .Open()
@@ -461,13 +455,7 @@ Partial Public Class frmReports
                 'New code for enabling the WinDows authentication security
                 .ConnectionString = "Provider=SQLOLEDB;Data Source=" & (txtDBSQLServerName.Text) & ";Initial Catalog=;Integrated Security = SSPI;"
             Else
-                Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
-                lcsb("Provider") = "SQLOLEDB"
-                lcsb("Data Source") = txtDBSQLServerName.Text.Trim
-                lcsb("Initial Catalog") = ""
-                lcsb("User ID") = txtSQLUserID.Text.Trim
-                lcsb("Password") = txtSQLUserPwd.Text.Trim
-                .ConnectionString = lcsb.ConnectionString
+                .ConnectionString = gf_SQLLoginConnectString(txtDBSQLServerName.Text.Trim, txtSQLUserID.Text.Trim, txtSQLUserPwd.Text.Trim)
             End If
             .Open()
         End With

@@ -13,6 +13,17 @@ Module modGeneral
         MessageBox.Show(ls_Message, pCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
+    'the SQL login connection string with no database chosen; the builder quotes a value that holds a separator
+    Public Function gf_SQLLoginConnectString(ByVal as_Server As String, ByVal as_UserID As String, ByVal as_Password As String) As String
+        Dim lcsb As New System.Data.Common.DbConnectionStringBuilder
+        lcsb("Provider") = "SQLOLEDB"
+        lcsb("Data Source") = as_Server
+        lcsb("Initial Catalog") = ""
+        lcsb("User ID") = as_UserID
+        lcsb("Password") = as_Password
+        Return lcsb.ConnectionString
+    End Function
+
     'opens cnGlobal on the string given ("" = gs_ConnectString) unless it is open, or closes it
     Public Sub gp_cnGlobal(ByVal OpenCnFlag As Boolean, Optional ByVal pConnectString As String = "")
         Try
