@@ -1322,7 +1322,7 @@ FunctionReturn:
         ls_minor = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileMinorPart
         ls_Build = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileBuildPart
 
-        If CInt(ls_WebMajor) >= CInt(ls_major) And CInt(ls_WebMinor) >= CInt(ls_minor) And CInt(ls_WebBuild) > CInt(ls_Build) Then
+        If New Version(CInt(ls_WebMajor), CInt(ls_WebMinor), CInt(ls_WebBuild)) > New Version(CInt(ls_major), CInt(ls_minor), CInt(ls_Build)) Then
             If ls_WhatsChanged <> "1" Then
                 ls_WebTextDoc = ""
                 If Not MessageOnly Then

@@ -326,12 +326,12 @@ Public Class MainWindowTests
     End Sub
 
     ' Agent2008Updates.txt: a label line before each value (version, download, what changed, ... log, what's new).
-    Private Shared Function UpdateFolder(ByVal ai_Build As Integer) As String
+    Private Shared Function UpdateFolder(ByVal ai_Build As Integer, Optional ByVal ai_Minor As Integer = 0) As String
         Dim lo_Version As FileVersionInfo = FileVersionInfo.GetVersionInfo(GetType(frmAgent).Assembly.Location)
-        Dim ls_Dir As String = Path.Combine(Root, "updates" & ai_Build)
+        Dim ls_Dir As String = Path.Combine(Root, "updates" & ai_Minor & ai_Build)
         Directory.CreateDirectory(ls_Dir)
         File.WriteAllText(Path.Combine(ls_Dir, "AgentUpdate.exe"), "update " & ai_Build)
-        File.WriteAllText(Path.Combine(ls_Dir, "Agent2008Updates.txt"), String.Join(vbCrLf, "Major", lo_Version.FileMajorPart, "Minor", lo_Version.FileMinorPart,
+        File.WriteAllText(Path.Combine(ls_Dir, "Agent2008Updates.txt"), String.Join(vbCrLf, "Major", lo_Version.FileMajorPart, "Minor", lo_Version.FileMinorPart + ai_Minor,
             "Build", lo_Version.FileBuildPart + ai_Build, "Download", "", "WhatsChanged", "0", "Upgrade", "", "Current", "", "Date", "",
             "Log", "changes.txt", "New1", "Faster checks", "New2", "", "New3", ""))
         gf_SaveRegSetting("AG90", "GENERAL", "RunUpdate", "0")
@@ -356,6 +356,12 @@ Public Class MainWindowTests
                Assert.Equal("Message: Download from Network completed successfully!", TakeMessages())
                Assert.Equal("update 1", File.ReadAllText(ls_Copy))
                Assert.Equal("1", gf_GetRegSetting("AG90", "GENERAL", "RunUpdate", ""))
+               ' A higher minor version is offered though its build number is not higher.
+               UpdateFolder(0, 1)
+               gp_GetUpdates(True)
+               lo_Update = OpenForm(Of frmUpdate)()
+               Assert.Contains("Upgrade Version available = 1.1.0", lo_Update.txtMessage.Text)
+               lo_Update.Close()
            End Sub)
     End Sub
 
